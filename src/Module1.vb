@@ -208,6 +208,10 @@ Partial Module Module1
 
     Public anmeldepasswort As String
 
+    Public pdfdateiname As String
+    Public pdfdateinameohnepfad As String
+    Public pdfhochladenfehlerflagge
+
     Public Sub OptionenSpeichern()
         On Error GoTo Fehlermeldung
         ' The six lines written here (print format, font format, two encoded stamp text parts,
