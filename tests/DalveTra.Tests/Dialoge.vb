@@ -1,26 +1,31 @@
 ''' <summary>
-''' Beantwortet modale Fenster (MsgBox, ShowDialog) während eines Tests: ein Zeitgeber sucht das
-''' offene modale Fenster und führt die nächste vorgemerkte Antwort aus. Jedes bediente Fenster
-''' wird mit Titel und Text in Gesehen vermerkt; ein unerwartetes wird vermerkt und geschlossen.
+''' Bedient Fenster während eines Tests: ein Zeitgeber sucht das oberste modale Fenster (MsgBox,
+''' ShowDialog) oder das erwartete Fenster und führt die nächste vorgemerkte Aktion damit aus.
+''' Jedes bediente Fenster wird mit Titel und Text in Gesehen vermerkt; ein modales Fenster, das
+''' keine Aktion erwartet, wird nach zehn Sekunden als unerwartet vermerkt und geschlossen.
 ''' </summary>
 Public Module Dialoge
 
     Public ReadOnly Gesehen As New List(Of String)
-    Private ReadOnly antworten As New Queue(Of Action(Of Form))
-    Private ReadOnly erledigt As New HashSet(Of Form)
+    Private ReadOnly antworten As New Queue(Of KeyValuePair(Of String, Action(Of Form)))
     Private WithEvents uhr As Timer
+    Private wartend As Form
+    Private wartetseit As Date
 
-    ''' <summary>Klickt im nächsten modalen Fenster den Knopf mit dieser Aufschrift.</summary>
+    ''' <summary>Klickt in der nächsten MsgBox den Knopf mit dieser Aufschrift.</summary>
     Public Sub Klicken(ParamArray aufschriften As String())
         For Each aufschrift In aufschriften
             Dim a = aufschrift
-            Bedienen(Sub(f) KnopfDrücken(f, a))
+            Bedienen("MsgBox", Sub(f) KnopfDrücken(f, a))
         Next
     End Sub
 
-    ''' <summary>Führt die Aktion mit dem nächsten modalen Fenster aus.</summary>
-    Public Sub Bedienen(ByVal aktion As Action(Of Form))
-        antworten.Enqueue(aktion)
+    ''' <summary>
+    ''' Führt die Aktion mit dem Fenster dieses Namens aus, sobald es sichtbar ist ("MsgBox" für
+    ''' eine Meldung). Die Aktion darf nicht blockieren: Knöpfe drückt KnopfDrücken verzögert.
+    ''' </summary>
+    Public Sub Bedienen(ByVal formname As String, ByVal aktion As Action(Of Form))
+        antworten.Enqueue(New KeyValuePair(Of String, Action(Of Form))(formname, aktion))
         If uhr Is Nothing Then
             uhr = New Timer With {.Interval = 150}
         End If
@@ -30,25 +35,40 @@ Public Module Dialoge
     Public Sub Aufräumen()
         antworten.Clear()
         Gesehen.Clear()
-        erledigt.Clear()
     End Sub
 
     Public Function Offen() As Integer
         Return antworten.Count
     End Function
 
+    ''' <summary>Wartet unter Nachrichtenverarbeitung, bis die Bedingung gilt.</summary>
+    Public Function Warten(ByVal bedingung As Func(Of Boolean), Optional ByVal sekunden As Integer = 30) As Boolean
+        Dim ende = Date.Now.AddSeconds(sekunden)
+        Do Until bedingung()
+            If Date.Now > ende Then Return False
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+        Return True
+    End Function
+
     Public Sub KnopfDrücken(ByVal f As Form, ByVal aufschrift As String)
         ' Die MessageBox von Mono beschriftet ihre Knöpfe englisch.
         Dim namen As New Dictionary(Of String, String) From {{"Ja", "Yes"}, {"Nein", "No"}, {"Abbrechen", "Cancel"}}
         Dim knöpfe = AlleSteuerelemente(f).OfType(Of Button)()
-        Dim knopf = knöpfe.FirstOrDefault(Function(b) b.Text.Replace("&", "") = aufschrift OrElse
+        Dim knopf = knöpfe.FirstOrDefault(Function(b) b.Text.Replace("&", "") = aufschrift OrElse b.Name = aufschrift OrElse
                                               (namen.ContainsKey(aufschrift) AndAlso b.Text.Replace("&", "") = namen(aufschrift)))
         If knopf Is Nothing Then
+            Gesehen.Add("KEIN KNOPF '" & aufschrift & "' in " & Beschreibung(f) & " (" & String.Join(", ", knöpfe.Select(Function(b) b.Text)) & ")")
             f.Close()
-            Throw New Exception("Kein Knopf '" & aufschrift & "' in " & Beschreibung(f) & " (" & String.Join(", ", knöpfe.Select(Function(b) b.Text)) & ")")
+            Exit Sub
         End If
-        knopf.PerformClick()
+        f.BeginInvoke(New MethodInvoker(AddressOf knopf.PerformClick))
     End Sub
+
+    Public Function Steuerelement(Of T As Control)(ByVal f As Form, ByVal name As String) As T
+        Return AlleSteuerelemente(f).OfType(Of T)().First(Function(c) c.Name = name)
+    End Function
 
     Public Function AlleSteuerelemente(ByVal c As Control) As IEnumerable(Of Control)
         Dim liste As New List(Of Control)
@@ -61,7 +81,7 @@ Public Module Dialoge
 
     ''' <summary>Titel und, bei einer MessageBox, ihr Text.</summary>
     Public Function Beschreibung(ByVal f As Form) As String
-        Dim text As String = f.Text
+        Dim text As String = f.Name & ": " & f.Text
         For Each feld In f.GetType().GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
             If feld.FieldType Is GetType(String) AndAlso feld.Name.Contains("text") Then
                 text &= " | " & CStr(feld.GetValue(f))
@@ -70,15 +90,39 @@ Public Module Dialoge
         Return text
     End Function
 
+    Private Function IstMeldung(ByVal f As Form) As Boolean
+        Return f.GetType().Name.Contains("MessageBox")
+    End Function
+
     Private Sub uhr_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles uhr.Tick
-        Dim modal = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso Not erledigt.Contains(f))
-        If modal Is Nothing Then Exit Sub
-        erledigt.Add(modal)
-        Gesehen.Add(Beschreibung(modal))
+        Dim formen = Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Visible).ToList()
+        Dim modal = formen.LastOrDefault(Function(f) f.Modal)
         If antworten.Count > 0 Then
-            antworten.Dequeue()(modal)
-        Else
-            Gesehen(Gesehen.Count - 1) = "UNERWARTET: " & Gesehen(Gesehen.Count - 1)
+            Dim name = antworten.Peek().Key
+            Dim ziel As Form
+            If name = "MsgBox" Then
+                ziel = If(modal IsNot Nothing AndAlso IstMeldung(modal), modal, Nothing)
+            ElseIf modal IsNot Nothing Then
+                ziel = If(modal.Name = name, modal, Nothing)
+            Else
+                ziel = formen.LastOrDefault(Function(f) f.Name = name)
+            End If
+            If ziel IsNot Nothing Then
+                wartend = Nothing
+                Gesehen.Add(Beschreibung(ziel))
+                Console.WriteLine("FENSTER " & Beschreibung(ziel))
+                antworten.Dequeue().Value.Invoke(ziel)
+                Exit Sub
+            End If
+        End If
+        If modal Is Nothing Then Exit Sub
+        If modal IsNot wartend Then
+            wartend = modal
+            wartetseit = Date.Now
+        ElseIf Date.Now > wartetseit.AddSeconds(10) Then
+            Gesehen.Add("UNERWARTET: " & Beschreibung(modal))
+            Console.WriteLine("UNERWARTET " & Beschreibung(modal))
+            wartend = Nothing
             modal.Close()
         End If
     End Sub

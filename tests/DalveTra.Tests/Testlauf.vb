@@ -11,6 +11,11 @@ Public Module Testlauf
 
     <STAThread()>
     Public Function Main(ByVal args As String()) As Integer
+        If args.Length = 2 AndAlso args(0) = "--programm" Then
+            Abläufe.Vorbereiten()
+            Return Programmlauf.Ausführen(args(1))
+        End If
+        AppDomain.CurrentDomain.SetPrincipalPolicy(Security.Principal.PrincipalPolicy.WindowsPrincipal)
         Dim bestanden As Integer = 0
         Dim fehlgeschlagen As Integer = 0
         Dim tests = From t In GetType(Testlauf).Assembly.GetTypes()
