@@ -359,7 +359,7 @@ Public Class Form15
         MkDir(heimpfad & "\backup")
 
         For Each loDatei As String In My.Computer.FileSystem.GetFiles(heimpfad & "\backup", FileIO.SearchOption.SearchAllSubDirectories, "*.*")
-            My.Computer.FileSystem.DeleteFile(loDatei, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
+            My.Computer.FileSystem.DeleteFile(loDatei)
         Next
 
         If transfertyp = "SFTP" Then
@@ -391,7 +391,7 @@ Public Class Form15
             Exit Sub
         End If
         BackupDatumBestimmen()
-        ' A 1 here means the marker file CALDALIX-Web-00.trm in the backup folder could not be
+        ' A 1 here means the marker file caldalix-web-00.trm in the backup folder could not be
         ' read.
         If backupnonexistentflagge = 1 Then
             If optionenglisch = 0 Then
@@ -476,11 +476,11 @@ Public Class Form15
                         Dim transferOptions As New TransferOptions
                         transferOptions.TransferMode = TransferMode.Binary
 
-                        ' Finds the last backslash. For "C:\h\backup\x.trm" (17 characters) i ends
-                        ' at 12, and Right keeps the 5 characters "x.trm". Without a backslash i
-                        ' ends at 0 and the whole name is kept.
+                        ' Finds the last path separator. For "C:\h\backup\x.trm" (17 characters) i
+                        ' ends at 12, and Right keeps the 5 characters "x.trm". Without a separator
+                        ' i ends at 0 and the whole name is kept.
                         For i = Len(annehmender_Dateiname) To 1 Step -1
-                            If Mid(annehmender_Dateiname, i, 1) = "\" Then Exit For
+                            If Mid(annehmender_Dateiname, i, 1) = "\" Or Mid(annehmender_Dateiname, i, 1) = "/" Then Exit For
                         Next i
                         a = Microsoft.VisualBasic.Right(annehmender_Dateiname, Len(annehmender_Dateiname) - i)
 
@@ -508,7 +508,7 @@ Public Class Form15
             AlleServerDateienLöschenFTP()
             For Each loDatei As String In My.Computer.FileSystem.GetFiles(heimpfad & "\backup", FileIO.SearchOption.SearchAllSubDirectories, "*.*")
                 For i = Len(loDatei) To 1 Step -1
-                    If Mid(loDatei, i, 1) = "\" Then Exit For
+                    If Mid(loDatei, i, 1) = "\" Or Mid(loDatei, i, 1) = "/" Then Exit For
                 Next i
                 a = Microsoft.VisualBasic.Right(loDatei, Len(loDatei) - i)
                 My.Computer.Network.UploadFile(loDatei, FTPAdresse & "/" & FTPwebpfad & "/" & a, FTPUserName, FTPPassword)
@@ -527,7 +527,7 @@ Public Class Form15
         On Error GoTo L0
         ' The marker file's date and time stand for the date of the whole backup. If the file is
         ' missing, the error jumps to L0.
-        backupdatum = FileSystem.FileDateTime(heimpfad & "\backup\" & "CALDALIX-Web-00.trm")
+        backupdatum = FileSystem.FileDateTime(heimpfad & "\backup\" & "caldalix-web-00.trm")
 
         If optionenglisch = 1 Then
             ' The positions assume the Date turns into text as "dd.MM.yyyy HH:mm:ss". In that form

@@ -4,6 +4,9 @@
 set -euo pipefail
 here=$(cd "$(dirname "$0")/.." && pwd)
 out="$here/tests/DalveTra.Tests/bin/Test"
+# One run at a time: the tests share the server directory and the program's settings files.
+exec 9>/tmp/caldalix-tests.lock
+flock 9
 dotnet build "$here/tests/DalveTra.Tests/DalveTra.Tests.vbproj" -o "$out" -nologo -v q
 if [ -f /srv/caldalix-server.env ]; then set -a; . /srv/caldalix-server.env; set +a; fi
 export MONO_IOMAP=all LANG=de_DE.UTF-8 windir='C:\Windows'

@@ -129,7 +129,9 @@ cat > /etc/apache2/sites-available/caldalix.conf <<EOF
     ServerName localhost
     DocumentRoot $ROOT_DIR
     <Directory $ROOT_DIR>
-        Options FollowSymLinks
+        # Indexes: the client's back-up fetches every entry of the web directory over HTTP,
+        # the pdf folder too, which then comes as its listing.
+        Options FollowSymLinks Indexes
         AllowOverride AuthConfig
         Require all granted
         # Freshly uploaded files are served as they are now on disk.

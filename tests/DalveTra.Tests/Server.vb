@@ -29,9 +29,15 @@ Public Module Server
         For Each datei In Directory.GetFiles(Webverzeichnis)
             If Path.GetFileName(datei) <> ".htaccess" Then File.Delete(datei)
         Next
+        PdfOrdnerAnlegen()
         For Each datei In Directory.GetFiles(Path.Combine(Webverzeichnis, "pdf"))
             File.Delete(datei)
         Next
+    End Sub
+
+    ''' <summary>Der Ordner pdf/ des Servers, wie ihn stubs/server/start-servers.sh anlegt.</summary>
+    Public Sub PdfOrdnerAnlegen()
+        Process.Start("install", "-d -o " & Wert("CALDALIX_SFTP_USER") & " -g www-data -m 2755 " & Serverdatei("pdf")).WaitForExit()
     End Sub
 
     Public Sub LokalLeeren()
@@ -97,10 +103,7 @@ Public Module Server
     <Test>
     Public Sub StartZeigtDieForenUndEndeMeldetAb()
         EinstellungenLaden()
-        Dim f15 = DalveTra.My.MyProject.Forms.Form15
-        Dialoge.Klicken("Ja")
-        Dialoge.Bedienen("Form15", Sub(f) f.Close())
-        f15.Button5.PerformClick()
+        Form15Knopf("Button5", "Ja")
         For Each datei In {"CALDALIX-Web.ini", "CALDALIX-Web.pwm", "CALDALIX-Web.ftg"}
             If File.Exists(LokaleDatei(datei)) Then File.Delete(LokaleDatei(datei))
         Next

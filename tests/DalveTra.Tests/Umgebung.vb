@@ -7,6 +7,8 @@ Public Module Umgebung
         heimpfad = My.Application.Info.DirectoryPath
         optionenglisch = 0
         latenzintervall = "0"
+        ' Wie nach dem Start: Änderungen gehen an den Server.
+        DalveTra.My.MyProject.Forms.Form1.CheckBox1.Checked = True
     End Sub
 
 End Module
