@@ -1219,7 +1219,12 @@ Partial Class Form1
         Me.DataGridView1.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.DataGridView1.ColumnHeadersVisible = False
         Me.DataGridView1.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.Column1, Me.Column2, Me.Column3, Me.Column4, Me.Column5, Me.Column6, Me.Column7, Me.Column8, Me.Column9, Me.Column10, Me.Column11, Me.Column12, Me.Column13})
+        DataGridViewCellStyle1.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
+        DataGridViewCellStyle1.BackColor = System.Drawing.SystemColors.Window
         DataGridViewCellStyle1.Font = New System.Drawing.Font("Arial", 16.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        DataGridViewCellStyle1.ForeColor = System.Drawing.SystemColors.ControlText
+        DataGridViewCellStyle1.SelectionBackColor = System.Drawing.SystemColors.Highlight
+        DataGridViewCellStyle1.SelectionForeColor = System.Drawing.SystemColors.HighlightText
         DataGridViewCellStyle1.WrapMode = System.Windows.Forms.DataGridViewTriState.[False]
         Me.DataGridView1.DefaultCellStyle = DataGridViewCellStyle1
         Me.DataGridView1.Location = New System.Drawing.Point(8, 204)
@@ -1238,7 +1243,7 @@ Partial Class Form1
         Me.Column1.Name = "Column1"
         Me.Column1.ReadOnly = True
         Me.Column1.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
-        Me.Column1.Width = 5
+        Me.Column1.Width = 88
         '
         'Column2
         '
@@ -1247,7 +1252,7 @@ Partial Class Form1
         Me.Column2.Name = "Column2"
         Me.Column2.ReadOnly = True
         Me.Column2.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
-        Me.Column2.Width = 5
+        Me.Column2.Width = 88
         '
         'Column3
         '
@@ -1256,7 +1261,7 @@ Partial Class Form1
         Me.Column3.Name = "Column3"
         Me.Column3.ReadOnly = True
         Me.Column3.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
-        Me.Column3.Width = 5
+        Me.Column3.Width = 88
         '
         'Column4
         '
@@ -1265,7 +1270,7 @@ Partial Class Form1
         Me.Column4.Name = "Column4"
         Me.Column4.ReadOnly = True
         Me.Column4.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
-        Me.Column4.Width = 5
+        Me.Column4.Width = 88
         '
         'Column5
         '
@@ -1274,7 +1279,7 @@ Partial Class Form1
         Me.Column5.Name = "Column5"
         Me.Column5.ReadOnly = True
         Me.Column5.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
-        Me.Column5.Width = 5
+        Me.Column5.Width = 88
         '
         'Column6
         '
@@ -1283,7 +1288,7 @@ Partial Class Form1
         Me.Column6.Name = "Column6"
         Me.Column6.ReadOnly = True
         Me.Column6.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
-        Me.Column6.Width = 5
+        Me.Column6.Width = 88
         '
         'Column7
         '
@@ -1292,7 +1297,7 @@ Partial Class Form1
         Me.Column7.Name = "Column7"
         Me.Column7.ReadOnly = True
         Me.Column7.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
-        Me.Column7.Width = 5
+        Me.Column7.Width = 88
         '
         'Column8
         '
@@ -1301,7 +1306,7 @@ Partial Class Form1
         Me.Column8.Name = "Column8"
         Me.Column8.ReadOnly = True
         Me.Column8.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
-        Me.Column8.Width = 5
+        Me.Column8.Width = 88
         '
         'Column9
         '
@@ -1310,7 +1315,7 @@ Partial Class Form1
         Me.Column9.Name = "Column9"
         Me.Column9.ReadOnly = True
         Me.Column9.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
-        Me.Column9.Width = 5
+        Me.Column9.Width = 88
         '
         'Column10
         '
@@ -1319,7 +1324,7 @@ Partial Class Form1
         Me.Column10.Name = "Column10"
         Me.Column10.ReadOnly = True
         Me.Column10.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
-        Me.Column10.Width = 5
+        Me.Column10.Width = 88
         '
         'Column11
         '
@@ -1328,7 +1333,7 @@ Partial Class Form1
         Me.Column11.Name = "Column11"
         Me.Column11.ReadOnly = True
         Me.Column11.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
-        Me.Column11.Width = 5
+        Me.Column11.Width = 88
         '
         'Column12
         '
@@ -1337,7 +1342,7 @@ Partial Class Form1
         Me.Column12.Name = "Column12"
         Me.Column12.ReadOnly = True
         Me.Column12.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
-        Me.Column12.Width = 5
+        Me.Column12.Width = 88
         '
         'Column13
         '
@@ -1346,7 +1351,7 @@ Partial Class Form1
         Me.Column13.Name = "Column13"
         Me.Column13.ReadOnly = True
         Me.Column13.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
-        Me.Column13.Width = 5
+        Me.Column13.Width = 88
         '
         'DataGridView2
         '

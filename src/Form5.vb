@@ -79,6 +79,7 @@ Public Class Form5
         ' Textfelder löschen
         Form1.DataGridView1.Rows.Clear()
         Dim I As Object
+        On Error Resume Next
         For I = 0 To zeilenmax
             Form1.DataGridView1.Rows.RemoveAt(I)
         Next I
