@@ -7,6 +7,9 @@ Public Module Umgebung
         heimpfad = My.Application.Info.DirectoryPath
         optionenglisch = 0
         latenzintervall = "0"
+        ' Der Start des Programms (Form1_Load) läuft in den Programmlauf-Tests; hier gilt er als
+        ' gelaufen, die Tests laden die Einstellungen mit Server.EinstellungenLaden.
+        GetType(DalveTra.Form1).GetField("programmgestartetflagge", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).SetValue(Nothing, 1)
         ' Wie nach dem Start: Änderungen gehen an den Server.
         DalveTra.My.MyProject.Forms.Form1.CheckBox1.Checked = True
     End Sub
