@@ -68,6 +68,7 @@ Public Module Server
     Public Sub EinstellungenLaden()
         ServerEinrichten()
         HeimpfadBestimmen()
+        OptionenLaden()
         WindowsPfadBestimmen()
         SeriennummerBestimmen()
         VersionBestimmen()
