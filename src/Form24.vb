@@ -98,9 +98,9 @@ Public Class Form24
 
         newwebdatei = webdatei
 
-        While InStr(UploadDateiname, "\")
+        While InStr(UploadDateiname, Path.DirectorySeparatorChar)
 
-            l = InStr(UploadDateiname, "\")
+            l = InStr(UploadDateiname, Path.DirectorySeparatorChar)
             If l <> 0 Then UploadDateiname = Strings.Right(UploadDateiname, Len(UploadDateiname) - l)
 
         End While

@@ -50,19 +50,20 @@ Partial Module Module1
         ' forumonlineflagge is compared as the string "0"; any other value, empty included, counts
         ' as online.
         If forumonlineflagge = "0" Then
-            Form5.RadioButton1.Checked = True
-            Form5.RadioButton2.Enabled = False
-            Form5.RadioButton3.Enabled = False
+            Form25.RadioButton1.Checked = True
+            Form25.RadioButton2.Enabled = False
+            Form25.RadioButton3.Enabled = False
         Else
-            Form5.RadioButton2.Checked = True
-            Form5.RadioButton2.Enabled = True
-            Form5.RadioButton3.Enabled = True
+            Form25.RadioButton2.Checked = True
+            Form25.RadioButton2.Enabled = True
+            Form25.RadioButton3.Enabled = True
         End If
         ' Reset before the modal dialog so a cancel left over from an earlier call is not mistaken
         ' for a new one.
         forumwahlabbruchflagge = 0
         Form25.ShowDialog()
         If forumwahlabbruchflagge = 1 Then Exit Sub
+        Form24.Show()
     End Sub
 
     ''' <summary>

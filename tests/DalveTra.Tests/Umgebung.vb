@@ -4,6 +4,11 @@
 Public Module Umgebung
 
     Public Sub Vorbereiten()
+        ' Fenster eines früheren Tests: Form1 und Form4 werden verborgen (Form1 hält dabei seine
+        ' Live-Aktualisierung an), die anderen geschlossen.
+        For Each f In Application.OpenForms.Cast(Of Form)().ToList()
+            If TypeOf f Is DalveTra.Form1 OrElse TypeOf f Is DalveTra.Form4 Then f.Hide() Else f.Close()
+        Next
         heimpfad = My.Application.Info.DirectoryPath
         optionenglisch = 0
         latenzintervall = "0"
