@@ -18,4 +18,6 @@ if [ -z "${DISPLAY:-}" ]; then
   sleep 1
 fi
 cd "$out"
-timeout 1800 mono DalveTra.Tests.exe "$@"
+# A test process that ends early (the program's End) prints no summary: that counts as a failure.
+timeout 1800 mono DalveTra.Tests.exe "$@" | tee "$out/testlauf.log"
+grep -q '^[0-9]* passed, 0 failed$' "$out/testlauf.log"
