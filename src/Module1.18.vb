@@ -153,7 +153,7 @@ Fehler:
 			End If
 		Next i
 		anzahl = lnummer
-		anzahlabgemeldeterbenutzer = anzahl
+		anzahlangemeldeterbenutzer = anzahl
 
 		On Error GoTo Fehler
 		forumnummer = -2
@@ -231,7 +231,7 @@ Fehler:
 			End If
 		Next i
 		anzahl = lnummer
-		anzahlabgemeldeterbenutzer = anzahl
+		anzahlangemeldeterbenutzer = anzahl
 
 		On Error GoTo Fehler
 		forumnummer = -2
