@@ -175,7 +175,7 @@ On Error Resume Next
                 End If
                 ' Cells for dates that do not exist, such as Feb 29 outside a leap year or Apr 31,
                 ' show only the year.
-                If zelleX = 2 And zelleY = 29 And schaltjahrflagge = 0 Then Form1.Label2.Text = forumname
+                If zelleX = 2 And zelleY = 29 And kalenderschaltjahr = 0 Then Form1.Label2.Text = forumname
                 If zelleX = 2 And zelleY = 30 Then Form1.Label2.Text = forumname
                 If zelleX = 2 And zelleY = 31 Then Form1.Label2.Text = forumname
                 If zelleX = 4 And zelleY = 31 Then Form1.Label2.Text = forumname
@@ -256,9 +256,9 @@ On Error Resume Next
                         servertext1 = Right(servertext1, Len(servertext1) - 6)
                     End If
                 End If
-                ' When no prefix was split off and the line is not numeric, the time column gets
-                ' six blanks and the whole line stays in the text column.
-                If zeit = servertext1 And Val(zeit) = 0 Then zeit = "      "
+                ' When no prefix was split off, the time column gets six blanks and the whole line
+                ' stays in the text column.
+                If zeit = servertext1 Then zeit = "      "
                 Form1.DataGridView2.Rows.Add(zeit, servertext1)
             Else
                 ' The text after the last line feed also becomes a row, even when it is empty.
@@ -274,7 +274,7 @@ On Error Resume Next
                         servertext1 = Right(servertext1, Len(servertext1) - 6)
                     End If
                 End If
-                If zeit = servertext1 And Val(zeit) = 0 Then zeit = "      "
+                If zeit = servertext1 Then zeit = "      "
                 Form1.DataGridView2.Rows.Add(zeit, servertext1)
             End If
         End While
