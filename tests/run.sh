@@ -18,6 +18,7 @@ if [ -z "${DISPLAY:-}" ]; then
   sleep 1
 fi
 cd "$out"
-# A test process that ends early (the program's End) prints no summary: that counts as a failure.
-timeout 1800 mono DalveTra.Tests.exe "$@" | tee "$out/testlauf.log"
+# The summary line decides: a test process that ends early (the program's End) prints none.
+# Mono may still fail in the forms' finalizers after the summary; that exit code does not count.
+timeout 1800 mono DalveTra.Tests.exe "$@" | tee "$out/testlauf.log" || true
 grep -q '^[0-9]* passed, 0 failed$' "$out/testlauf.log"
