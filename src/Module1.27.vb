@@ -8,19 +8,6 @@ Partial Module Module1
         Dim druckdokument As New PrintDocument
         Dim druckvorschau As PrintPreviewDialog
 
-        ' Ohne Drucker wirft das Anlegen der Vorschauseite InvalidPrinterException, aber erst beim
-        ' Zeichnen im offenen Dialog, wo der Fehler nicht mehr hierher zurückkommt. Darum wird der
-        ' Drucker vorher geprüft.
-        If druckdokument.PrinterSettings.IsValid = False Then
-            If optionenglisch = 0 Then
-                MsgBox("Es wurde kein Drucker gefunden. Die Druckvorschau kann nicht angezeigt werden.", MsgBoxStyle.Exclamation, "Druckvorschau")
-            Else
-                MsgBox("No printer was found. The print preview cannot be shown.", MsgBoxStyle.Exclamation, "Printer Preview")
-            End If
-            druckdokument.Dispose()
-            Exit Sub
-        End If
-
         If druckformat = "landscape" Then
             druckdokument.DefaultPageSettings.Landscape = True
         Else
@@ -135,33 +122,22 @@ Partial Module Module1
         pdfdateiname = heimpfad & "\" & pdfdateinameohnepfad
 
         Form1.Cursor = Cursors.WaitCursor
-        Try
-            dokument = New PdfDocument
-            seite = dokument.AddPage
-            seite.Size = PdfSharp.PageSize.A4
-            If druckformat = "landscape" Then
-                seite.Orientation = PdfSharp.PageOrientation.Landscape
-            Else
-                seite.Orientation = PdfSharp.PageOrientation.Portrait
-            End If
+        dokument = New PdfDocument
+        seite = dokument.AddPage
+        seite.Size = PdfSharp.PageSize.A4
+        If druckformat = "landscape" Then
+            seite.Orientation = PdfSharp.PageOrientation.Landscape
+        Else
+            seite.Orientation = PdfSharp.PageOrientation.Portrait
+        End If
 
-            grafik = XGraphics.FromPdfPage(seite)
-            ForumSeiteZeichnenPDF(grafik, New XRect(rand, rand, seite.Width.Point - 2 * rand, seite.Height.Point - 2 * rand))
-            grafik.Dispose()
+        grafik = XGraphics.FromPdfPage(seite)
+        ForumSeiteZeichnenPDF(grafik, New XRect(rand, rand, seite.Width.Point - 2 * rand, seite.Height.Point - 2 * rand))
+        grafik.Dispose()
 
-            dokument.Save(pdfdateiname)
-            dokument.Close()
-        Catch ex As Exception
-            Form1.Cursor = Cursors.Default
-            If optionenglisch = 0 Then
-                MsgBox("Die PDF-Datei " & pdfdateiname & " konnte nicht erstellt werden." & vbCrLf & ex.Message, MsgBoxStyle.Critical, "Als PDF drucken")
-            Else
-                MsgBox("The PDF file " & pdfdateiname & " could not be created." & vbCrLf & ex.Message, MsgBoxStyle.Critical, "Print to PDF")
-            End If
-            Exit Sub
-        End Try
+        dokument.Save(pdfdateiname)
+        dokument.Close()
 
-        ' Nur der genaue Text "SFTP" wählt SFTP, jeder andere Wert FTP (wie in VersionBestimmen).
         If transfertyp = "SFTP" Then
             PDFDateiHochladenSFTP()
         Else
@@ -174,12 +150,6 @@ Partial Module Module1
                 MsgBox("Die PDF-Datei " & pdfdateiname & " wurde erstellt, konnte aber nicht auf den Server hochgeladen werden.", MsgBoxStyle.Exclamation, "Als PDF drucken")
             Else
                 MsgBox("The PDF file " & pdfdateiname & " has been created but could not be uploaded to the server.", MsgBoxStyle.Exclamation, "Print to PDF")
-            End If
-        Else
-            If optionenglisch = 0 Then
-                MsgBox("Die PDF-Datei " & pdfdateinameohnepfad & " wurde erstellt und in den Ordner pdf auf dem Server hochgeladen.", MsgBoxStyle.Information, "Als PDF drucken")
-            Else
-                MsgBox("The PDF file " & pdfdateinameohnepfad & " has been created and uploaded to the folder pdf on the server.", MsgBoxStyle.Information, "Print to PDF")
             End If
         End If
     End Sub

@@ -37,6 +37,8 @@ Public Module Server
 
     ''' <summary>Der Ordner pdf/ des Servers, wie ihn stubs/server/start-servers.sh anlegt.</summary>
     Public Sub PdfOrdnerAnlegen()
+        ' Das Einspielen einer Sicherung legt statt des Ordners die gesicherte Liste als Datei ab.
+        If File.Exists(Serverdatei("pdf")) Then File.Delete(Serverdatei("pdf"))
         Process.Start("install", "-d -o " & Wert("CALDALIX_SFTP_USER") & " -g www-data -m 2755 " & Serverdatei("pdf")).WaitForExit()
     End Sub
 

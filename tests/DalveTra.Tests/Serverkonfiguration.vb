@@ -32,6 +32,9 @@ Public Module Serverkonfiguration
         Next
 
         File.Delete(Serverdatei("caldalix-web-07.trm"))
+        For Each datei In Directory.GetFiles(Serverdatei("pdf"))
+            File.Delete(datei)
+        Next
         Form15Knopf("Button2", "Ja")
         PdfOrdnerAnlegen()
         Prüfen(File.Exists(Serverdatei("caldalix-web-07.trm")), "Die Sicherung wurde nicht eingespielt")
