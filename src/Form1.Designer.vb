@@ -330,261 +330,235 @@ Partial Class Form1
         '
         'Label3
         '
-        Me.Label3.AutoSize = True
         Me.Label3.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label3.Location = New System.Drawing.Point(8, 46)
         Me.Label3.Name = "Label3"
-        Me.Label3.Size = New System.Drawing.Size(80, 12)
+        Me.Label3.Size = New System.Drawing.Size(40, 36)
         Me.Label3.TabIndex = 3
         Me.Label3.Text = "Forum auswählen"
         '
         'Label4
         '
-        Me.Label4.AutoSize = True
         Me.Label4.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label4.Location = New System.Drawing.Point(96, 46)
         Me.Label4.Name = "Label4"
-        Me.Label4.Size = New System.Drawing.Size(80, 12)
+        Me.Label4.Size = New System.Drawing.Size(40, 36)
         Me.Label4.TabIndex = 4
         Me.Label4.Text = "Druckvorschau"
         '
         'Label5
         '
-        Me.Label5.AutoSize = True
         Me.Label5.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label5.Location = New System.Drawing.Point(140, 46)
         Me.Label5.Name = "Label5"
-        Me.Label5.Size = New System.Drawing.Size(80, 12)
+        Me.Label5.Size = New System.Drawing.Size(40, 36)
         Me.Label5.TabIndex = 5
         Me.Label5.Text = "Druckeinstellungen"
         '
         'Label6
         '
-        Me.Label6.AutoSize = True
         Me.Label6.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label6.Location = New System.Drawing.Point(52, 46)
         Me.Label6.Name = "Label6"
-        Me.Label6.Size = New System.Drawing.Size(80, 12)
+        Me.Label6.Size = New System.Drawing.Size(40, 36)
         Me.Label6.TabIndex = 6
         Me.Label6.Text = "Uhrzeit einfügen"
         '
         'Label7
         '
-        Me.Label7.AutoSize = True
         Me.Label7.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label7.Location = New System.Drawing.Point(96, 46)
         Me.Label7.Name = "Label7"
-        Me.Label7.Size = New System.Drawing.Size(80, 12)
+        Me.Label7.Size = New System.Drawing.Size(40, 36)
         Me.Label7.TabIndex = 7
         Me.Label7.Text = "Uhrzeit entfernen"
         '
         'Label8
         '
-        Me.Label8.AutoSize = True
         Me.Label8.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label8.Location = New System.Drawing.Point(140, 46)
         Me.Label8.Name = "Label8"
-        Me.Label8.Size = New System.Drawing.Size(80, 12)
+        Me.Label8.Size = New System.Drawing.Size(172, 36)
         Me.Label8.TabIndex = 8
         Me.Label8.Text = "Uhrzeit bearbeiten"
         '
         'Label9
         '
-        Me.Label9.AutoSize = True
         Me.Label9.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label9.Location = New System.Drawing.Point(96, 46)
         Me.Label9.Name = "Label9"
-        Me.Label9.Size = New System.Drawing.Size(80, 12)
+        Me.Label9.Size = New System.Drawing.Size(40, 36)
         Me.Label9.TabIndex = 9
         Me.Label9.Text = "Schriftformat"
         '
         'Label10
         '
-        Me.Label10.AutoSize = True
         Me.Label10.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label10.Location = New System.Drawing.Point(140, 46)
         Me.Label10.Name = "Label10"
-        Me.Label10.Size = New System.Drawing.Size(80, 12)
+        Me.Label10.Size = New System.Drawing.Size(40, 36)
         Me.Label10.TabIndex = 10
         Me.Label10.Text = "Zellgröße anpassen"
         '
         'Label11
         '
-        Me.Label11.AutoSize = True
         Me.Label11.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label11.Location = New System.Drawing.Point(228, 46)
         Me.Label11.Name = "Label11"
-        Me.Label11.Size = New System.Drawing.Size(80, 12)
+        Me.Label11.Size = New System.Drawing.Size(40, 36)
         Me.Label11.TabIndex = 11
         Me.Label11.Text = "Eintrag Historie"
         '
         'Label12
         '
-        Me.Label12.AutoSize = True
         Me.Label12.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label12.Location = New System.Drawing.Point(316, 46)
         Me.Label12.Name = "Label12"
-        Me.Label12.Size = New System.Drawing.Size(80, 12)
+        Me.Label12.Size = New System.Drawing.Size(40, 36)
         Me.Label12.TabIndex = 12
         Me.Label12.Text = "Letzter Schreibzugriff"
         '
         'Label13
         '
-        Me.Label13.AutoSize = True
         Me.Label13.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label13.Location = New System.Drawing.Point(360, 46)
         Me.Label13.Name = "Label13"
-        Me.Label13.Size = New System.Drawing.Size(80, 12)
+        Me.Label13.Size = New System.Drawing.Size(40, 36)
         Me.Label13.TabIndex = 13
         Me.Label13.Text = "Infotext zum Forum"
         '
         'Label14
         '
-        Me.Label14.AutoSize = True
         Me.Label14.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label14.Location = New System.Drawing.Point(404, 46)
         Me.Label14.Name = "Label14"
-        Me.Label14.Size = New System.Drawing.Size(80, 12)
+        Me.Label14.Size = New System.Drawing.Size(40, 36)
         Me.Label14.TabIndex = 14
         Me.Label14.Text = "Über das Programm"
         '
         'Label15
         '
-        Me.Label15.AutoSize = True
         Me.Label15.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label15.Location = New System.Drawing.Point(272, 46)
         Me.Label15.Name = "Label15"
-        Me.Label15.Size = New System.Drawing.Size(80, 12)
+        Me.Label15.Size = New System.Drawing.Size(126, 36)
         Me.Label15.TabIndex = 15
         Me.Label15.Text = "Wochenenden, Feiertage und Ferien"
         '
         'Label16
         '
-        Me.Label16.AutoSize = True
         Me.Label16.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label16.Location = New System.Drawing.Point(272, 46)
         Me.Label16.Name = "Label16"
-        Me.Label16.Size = New System.Drawing.Size(80, 12)
+        Me.Label16.Size = New System.Drawing.Size(172, 36)
         Me.Label16.TabIndex = 16
         Me.Label16.Text = "Forum bearbeiten"
         '
         'Label17
         '
-        Me.Label17.AutoSize = True
         Me.Label17.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label17.Location = New System.Drawing.Point(228, 46)
         Me.Label17.Name = "Label17"
-        Me.Label17.Size = New System.Drawing.Size(80, 12)
+        Me.Label17.Size = New System.Drawing.Size(40, 36)
         Me.Label17.TabIndex = 17
         Me.Label17.Text = "Kalender formatieren"
         '
         'Label18
         '
-        Me.Label18.AutoSize = True
         Me.Label18.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label18.Location = New System.Drawing.Point(316, 46)
         Me.Label18.Name = "Label18"
-        Me.Label18.Size = New System.Drawing.Size(80, 12)
+        Me.Label18.Size = New System.Drawing.Size(80, 36)
         Me.Label18.TabIndex = 18
         Me.Label18.Text = "Stempel einfügen"
         '
         'Label19
         '
-        Me.Label19.AutoSize = True
         Me.Label19.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label19.Location = New System.Drawing.Point(228, 46)
         Me.Label19.Name = "Label19"
-        Me.Label19.Size = New System.Drawing.Size(80, 12)
+        Me.Label19.Size = New System.Drawing.Size(40, 36)
         Me.Label19.TabIndex = 19
         Me.Label19.Text = "Einstellungen des Forums"
         '
         'Label20
         '
-        Me.Label20.AutoSize = True
         Me.Label20.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label20.Location = New System.Drawing.Point(8, 46)
         Me.Label20.Name = "Label20"
-        Me.Label20.Size = New System.Drawing.Size(80, 12)
+        Me.Label20.Size = New System.Drawing.Size(40, 36)
         Me.Label20.TabIndex = 20
         Me.Label20.Text = "Text veröffentlichen"
         '
         'Label21
         '
-        Me.Label21.AutoSize = True
         Me.Label21.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label21.Location = New System.Drawing.Point(52, 46)
         Me.Label21.Name = "Label21"
-        Me.Label21.Size = New System.Drawing.Size(80, 12)
+        Me.Label21.Size = New System.Drawing.Size(216, 36)
         Me.Label21.TabIndex = 21
         Me.Label21.Text = "Eintrag bearbeiten"
         '
         'Label22
         '
-        Me.Label22.AutoSize = True
         Me.Label22.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label22.Location = New System.Drawing.Point(272, 46)
         Me.Label22.Name = "Label22"
-        Me.Label22.Size = New System.Drawing.Size(80, 12)
+        Me.Label22.Size = New System.Drawing.Size(40, 36)
         Me.Label22.TabIndex = 22
         Me.Label22.Text = "Rückgängig"
         '
         'Label23
         '
-        Me.Label23.AutoSize = True
         Me.Label23.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label23.Location = New System.Drawing.Point(316, 46)
         Me.Label23.Name = "Label23"
-        Me.Label23.Size = New System.Drawing.Size(80, 12)
+        Me.Label23.Size = New System.Drawing.Size(480, 36)
         Me.Label23.TabIndex = 23
         Me.Label23.Text = "Eintrag markieren"
         '
         'Label24
         '
-        Me.Label24.AutoSize = True
         Me.Label24.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label24.Location = New System.Drawing.Point(272, 46)
         Me.Label24.Name = "Label24"
-        Me.Label24.Size = New System.Drawing.Size(80, 12)
+        Me.Label24.Size = New System.Drawing.Size(40, 36)
         Me.Label24.TabIndex = 24
         Me.Label24.Text = "Eintrag suchen"
         '
         'Label25
         '
-        Me.Label25.AutoSize = True
         Me.Label25.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label25.Location = New System.Drawing.Point(8, 46)
         Me.Label25.Name = "Label25"
-        Me.Label25.Size = New System.Drawing.Size(80, 12)
+        Me.Label25.Size = New System.Drawing.Size(40, 36)
         Me.Label25.TabIndex = 25
         Me.Label25.Text = "Schriftformat"
         '
         'Label26
         '
-        Me.Label26.AutoSize = True
         Me.Label26.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label26.Location = New System.Drawing.Point(52, 46)
         Me.Label26.Name = "Label26"
-        Me.Label26.Size = New System.Drawing.Size(80, 12)
+        Me.Label26.Size = New System.Drawing.Size(40, 36)
         Me.Label26.TabIndex = 26
         Me.Label26.Text = "Zellgröße anpassen"
         '
         'Label27
         '
-        Me.Label27.AutoSize = True
         Me.Label27.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label27.Location = New System.Drawing.Point(8, 46)
         Me.Label27.Name = "Label27"
-        Me.Label27.Size = New System.Drawing.Size(80, 12)
+        Me.Label27.Size = New System.Drawing.Size(40, 36)
         Me.Label27.TabIndex = 27
         Me.Label27.Text = "Text veröffentlichen"
         '
         'Label28
         '
-        Me.Label28.AutoSize = True
         Me.Label28.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label28.Location = New System.Drawing.Point(448, 46)
         Me.Label28.Name = "Label28"
-        Me.Label28.Size = New System.Drawing.Size(80, 12)
+        Me.Label28.Size = New System.Drawing.Size(80, 36)
         Me.Label28.TabIndex = 28
         Me.Label28.Text = "Hilfe"
         '
@@ -1067,11 +1041,10 @@ Partial Class Form1
         '
         'Label82
         '
-        Me.Label82.AutoSize = True
         Me.Label82.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label82.Location = New System.Drawing.Point(448, 46)
         Me.Label82.Name = "Label82"
-        Me.Label82.Size = New System.Drawing.Size(80, 12)
+        Me.Label82.Size = New System.Drawing.Size(80, 36)
         Me.Label82.TabIndex = 82
         Me.Label82.Text = "Forum wiederherstellen"
         '
@@ -1086,11 +1059,10 @@ Partial Class Form1
         '
         'Label84
         '
-        Me.Label84.AutoSize = True
         Me.Label84.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label84.Location = New System.Drawing.Point(800, 46)
         Me.Label84.Name = "Label84"
-        Me.Label84.Size = New System.Drawing.Size(80, 12)
+        Me.Label84.Size = New System.Drawing.Size(80, 36)
         Me.Label84.TabIndex = 84
         Me.Label84.Text = "Administratormarkierung"
         '
@@ -1114,11 +1086,10 @@ Partial Class Form1
         '
         'Label87
         '
-        Me.Label87.AutoSize = True
         Me.Label87.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label87.Location = New System.Drawing.Point(184, 46)
         Me.Label87.Name = "Label87"
-        Me.Label87.Size = New System.Drawing.Size(80, 12)
+        Me.Label87.Size = New System.Drawing.Size(40, 36)
         Me.Label87.TabIndex = 87
         Me.Label87.Text = "Sprache Englisch"
         '
@@ -1157,11 +1128,10 @@ Partial Class Form1
         '
         'Label91
         '
-        Me.Label91.AutoSize = True
         Me.Label91.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label91.Location = New System.Drawing.Point(184, 46)
         Me.Label91.Name = "Label91"
-        Me.Label91.Size = New System.Drawing.Size(80, 12)
+        Me.Label91.Size = New System.Drawing.Size(40, 36)
         Me.Label91.TabIndex = 91
         Me.Label91.Text = "Als PDF drucken"
         '
@@ -1176,11 +1146,10 @@ Partial Class Form1
         '
         'Label93
         '
-        Me.Label93.AutoSize = True
         Me.Label93.Font = New System.Drawing.Font("Microsoft Sans Serif", 6.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label93.Location = New System.Drawing.Point(52, 46)
         Me.Label93.Name = "Label93"
-        Me.Label93.Size = New System.Drawing.Size(80, 12)
+        Me.Label93.Size = New System.Drawing.Size(40, 36)
         Me.Label93.TabIndex = 93
         Me.Label93.Text = "Anmeldung/Passwort"
         '
@@ -1231,6 +1200,7 @@ Partial Class Form1
         Me.DataGridView1.Name = "DataGridView1"
         Me.DataGridView1.ReadOnly = True
         Me.DataGridView1.RowHeadersVisible = False
+        Me.DataGridView1.RowTemplate.Height = 30
         Me.DataGridView1.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.CellSelect
         Me.DataGridView1.Size = New System.Drawing.Size(1180, 580)
         Me.DataGridView1.TabIndex = 3
