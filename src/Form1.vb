@@ -482,18 +482,7 @@ L0:
     ''' Zellen, Name, Flaggen und Passworte des Forums in die Kopie (Forum kopieren).
     ''' </summary>
     Private Sub ForumKopieren()
-        Dim spalte, zeile As Integer
-        For spalte = 0 To 14
-            For zeile = 0 To 32
-                ' Nur die Zellen dieses Forums; der Rest von textfeld kann von einem größeren Forum
-                ' stammen.
-                If spalte < spaltenmax And zeile < zeilenmax Then
-                    textfeldkopie(spalte, zeile) = textfeld(spalte, zeile)
-                Else
-                    textfeldkopie(spalte, zeile) = ""
-                End If
-            Next
-        Next
+        ZellenKopieren(textfeldkopie)
         kopieforumname = forumname
         kopieforumonlineflagge = forumonlineflagge
         kopiepasswortadmin = passwortadmin
@@ -503,19 +492,27 @@ L0:
     End Sub
 
     ''' <summary>
-    ''' Sichert den Stand vor Ausschneiden, Einfügen oder Löschen für Forum wiederherstellen.
+    ''' Kopiert die Zellen dieses Forums nach ziel; der Rest von textfeld kann von einem größeren
+    ''' Forum stammen und wird in ziel geleert.
     ''' </summary>
-    Private Sub ForumSichern()
+    Private Sub ZellenKopieren(ByVal ziel(,) As String)
         Dim spalte, zeile As Integer
         For spalte = 0 To 14
             For zeile = 0 To 32
                 If spalte < spaltenmax And zeile < zeilenmax Then
-                    textfeldwiederherstellen(spalte, zeile) = textfeld(spalte, zeile)
+                    ziel(spalte, zeile) = textfeld(spalte, zeile)
                 Else
-                    textfeldwiederherstellen(spalte, zeile) = ""
+                    ziel(spalte, zeile) = ""
                 End If
             Next
         Next
+    End Sub
+
+    ''' <summary>
+    ''' Sichert den Stand vor Ausschneiden, Einfügen oder Löschen für Forum wiederherstellen.
+    ''' </summary>
+    Private Sub ForumSichern()
+        ZellenKopieren(textfeldwiederherstellen)
         wiederherstellenforumnummer = forumnummer
         wiederherstellenforumname = forumname
         wiederherstellenforumonlineflagge = forumonlineflagge
