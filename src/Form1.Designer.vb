@@ -1159,7 +1159,7 @@ Partial Class Form1
         Me.RichTextBox1.Location = New System.Drawing.Point(8, 148)
         Me.RichTextBox1.Multiline = False
         Me.RichTextBox1.Name = "RichTextBox1"
-        Me.RichTextBox1.Size = New System.Drawing.Size(1180, 56)
+        Me.RichTextBox1.Size = New System.Drawing.Size(300, 56)
         Me.RichTextBox1.TabIndex = 1
         Me.RichTextBox1.Text = ""
         Me.ToolTip1.SetToolTip(Me.RichTextBox1, "Textfeld")
@@ -1334,6 +1334,7 @@ Partial Class Form1
         Me.DataGridView2.MultiSelect = False
         Me.DataGridView2.Name = "DataGridView2"
         Me.DataGridView2.RowHeadersVisible = False
+        Me.DataGridView2.RowTemplate.MinimumHeight = 30
         Me.DataGridView2.Size = New System.Drawing.Size(300, 580)
         Me.DataGridView2.TabIndex = 4
         Me.DataGridView2.Visible = False

@@ -63,6 +63,16 @@ Module Module2
             End Set
         End Property
 
+        ' Mono misst für die automatische Größe nur den Text: ohne den Abstand für das Bild und ohne die
+        ' Ränder, die es beim Zeichnen abzieht (mit den Rahmen bis zu 5 Punkte); in einer so knappen
+        ' Zelle zeichnet es keinen Text. Das Bild steht ungestaucht oben links und braucht seine Höhe.
+        Protected Overrides Function GetPreferredSize(ByVal graphics As Graphics, ByVal cellStyle As DataGridViewCellStyle, ByVal rowIndex As Integer, ByVal constraintSize As Size) As Size
+            Dim größe As Size = MyBase.GetPreferredSize(graphics, cellStyle, rowIndex, constraintSize)
+            Dim text As Size = TextRenderer.MeasureText(graphics, CStr(Me.FormattedValue), cellStyle.Font)
+            Dim bildhöhe As Integer = If(Me.Image Is Nothing, 0, Me.Image.Height + 1)
+            Return New Size(Math.Max(größe.Width, text.Width + cellStyle.Padding.Horizontal + 5), Math.Max(Math.Max(größe.Height, bildhöhe), text.Height + cellStyle.Padding.Vertical + 5))
+        End Function
+
         Protected Overrides Sub Paint(ByVal graphics As Graphics, ByVal clipBounds As Rectangle, ByVal cellBounds As Rectangle, ByVal rowIndex As Integer, ByVal cellState As DataGridViewElementStates, ByVal value As Object, ByVal formattedValue As Object, ByVal errorText As String, ByVal cellStyle As DataGridViewCellStyle, ByVal advancedBorderStyle As DataGridViewAdvancedBorderStyle, ByVal paintParts As DataGridViewPaintParts)
             MyBase.Paint(graphics, clipBounds, cellBounds, rowIndex, cellState, value, formattedValue, errorText, cellStyle, advancedBorderStyle, paintParts)
             Dim bild As Image = Me.Image

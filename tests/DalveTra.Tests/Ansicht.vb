@@ -173,12 +173,15 @@ Public Module Ansicht
         Try
             ForumÖffnen(9, 3, "lesen9")
             Dim text As String = ""
+            Dim imfenster As Boolean = False
             Dialoge.Bedienen("Form8", Sub(f)
                                           text = Steuerelement(Of Label)(f, "Label1").Text
+                                          imfenster = f.ClientRectangle.Contains(Steuerelement(Of Label)(f, "Label1").Bounds)
                                           f.Close()
                                       End Sub)
             Klick(F1().Label70)
             Prüfen(text.Contains("Version: " & versionnummer) AndAlso text.Contains(vbCrLf & Abläufe.Lizenznehmer), "Text von Form8: " & text)
+            Prüfen(imfenster, "Der Text von Form8 ragt aus dem Fenster")
         Finally
             F1().Hide()
         End Try
@@ -212,7 +215,7 @@ Public Module Ansicht
 
     <Test>
     Public Sub ZellgrößeAutomatischEinUndAus()
-        ForumEinrichten(9, "Zellforum")
+        ForumMitEinträgen(9, "Zellforum")
         ' Wie nach dem Start: der Start setzt die Option nicht.
         optionzellbreiteautosize = Nothing
         Try
@@ -220,6 +223,10 @@ Public Module Ansicht
             Klick(F1().Label33)
             Gleich(1, optionzellbreiteautosize, "Automatische Zellgröße")
             Gleich(DataGridViewAutoSizeColumnsMode.AllCells, F1().DataGridView1.AutoSizeColumnsMode, "Spaltenbreite automatisch")
+            ' Mono zeichnet den Text nur, wenn neben dem Symbol und in der Zeilenhöhe Platz für ihn ist.
+            Dim zelle = CType(F1().DataGridView1.Item(2, 3), DalveTra.Module2.TextAndImageCell)
+            Dim text = TextRenderer.MeasureText(CStr(zelle.Value), zelle.InheritedStyle.Font)
+            Prüfen(zelle.Size.Width >= zelle.Image.Width + text.Width AndAlso zelle.Size.Height >= text.Height + 5, "Zelle " & zelle.Size.ToString() & " zu klein für Symbol und Text " & text.ToString())
             Klick(F1().Label65)
             Gleich(0, optionzellbreiteautosize, "Feste Zellgröße")
             Gleich(DataGridViewAutoSizeColumnsMode.None, F1().DataGridView1.AutoSizeColumnsMode, "Spaltenbreite fest")

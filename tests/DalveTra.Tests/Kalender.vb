@@ -293,6 +293,7 @@ Public Module Kalender
             Gleich("      |9 Uhr Frühstück", String.Join("|", ansicht.Rows.Cast(Of DataGridViewRow)().SelectMany(Function(r) {CStr(r.Cells(0).Value), CStr(r.Cells(1).Value)})), "Zeile ohne Uhrzeit")
             ZelleKlicken(3, 10)
             Prüfen(ansicht.Visible And Not f.RichTextBox1.Visible, "Tagesansicht statt Textfeld")
+            Prüfen(f.DataGridView1.Left >= ansicht.Right AndAlso f.DataGridView1.Right <= f.ClientSize.Width AndAlso f.DataGridView1.Width > ansicht.Width, "Gitter " & f.DataGridView1.Bounds.ToString() & " nicht neben der Tagesansicht " & ansicht.Bounds.ToString())
             Gleich(1, ansicht.Rows.Count, "Zeilen einer leeren Zelle")
             ansicht.Item(0, 0).Value = "930"
             ansicht.Item(1, 0).Value = "Termin"
@@ -303,6 +304,7 @@ Public Module Kalender
             ansicht.Item(1, 1).Value = "Kaffee"
             Klick(f.Label79)
             Gleich("09.30 |14.15 ", ansicht.Item(0, 0).Value & "|" & ansicht.Item(0, 1).Value, "Formatierte Uhrzeiten")
+            Prüfen(ansicht.Rows(1).Height >= TextRenderer.MeasureText("Kaffee", ansicht.DefaultCellStyle.Font).Height + 5, "Zeile der Tagesansicht zu niedrig für ihren Text")
             Klick(f.Label57)
             Gleich("09.30 Termin" & vbLf & "14.15 Kaffee", Text(19, 3, 10), "Veröffentlichte Tagesansicht")
 
