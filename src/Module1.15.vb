@@ -361,11 +361,11 @@ Partial Module Module1
                 ' Characters 12 to 19 of "dd.mm.yyyy hh:mm:ss" are the time "hh:mm:ss".
                 eingabe = Mid(eingabe, 12, 8)
 
-                ' Hours 00 to 11 keep their digits and get " am", 12 gets " pm", 13 to 23 drop by
-                ' 12 and get " pm", and 24 becomes 12 am. Mid(eingabe, 3, 6) keeps ":mm:ss", and
-                ' any other hour string is left without a suffix.
+                ' Hours 00 and 24 become 12 am, 01 to 11 keep their digits and get " am", 12 gets
+                ' " pm", and 13 to 23 drop by 12 and get " pm". Mid(eingabe, 3, 6) keeps ":mm:ss",
+                ' and any other hour string is left without a suffix.
                 If Mid(eingabe, 1, 2) = "00" Then
-                    eingabe = eingabe & " am"
+                    eingabe = "12" & Mid(eingabe, 3, 6) & " am"
                 ElseIf Mid(eingabe, 1, 2) = "01" Then
                     eingabe = eingabe & " am"
                 ElseIf Mid(eingabe, 1, 2) = "02" Then

@@ -96,6 +96,8 @@ Partial Module Module1
 		FileClose()
 
 Weiter:
+		' An error from here on is not sent back to Weiter, which would repeat it endlessly.
+		On Error Resume Next
 		If (Form1.CheckBox1.Checked = True) Then
 			Form1.Cursor = Cursors.WaitCursor
 			If transfertyp = "SFTP" Then
@@ -178,6 +180,8 @@ Fehler:
 		FileClose()
 
 Weiter:
+		' An error from here on is not sent back to Weiter, which would repeat it endlessly.
+		On Error Resume Next
 		If (Form1.CheckBox1.Checked = True) Then
 			Form1.Cursor = Cursors.WaitCursor
 			If transfertyp = "SFTP" Then
@@ -256,6 +260,8 @@ Fehler:
 		FileClose()
 
 Weiter:
+		' An error from here on is not sent back to Weiter, which would repeat it endlessly.
+		On Error Resume Next
 		If (Form1.CheckBox1.Checked = True) Then
 			Form1.Cursor = Cursors.WaitCursor
 			If transfertyp = "SFTP" Then

@@ -72,6 +72,8 @@ Partial Module Module1
         Next
         FileClose()
 weiter:
+        ' An error from here on is not sent back to weiter, which would repeat it endlessly.
+        On Error Resume Next
 
         ' The upload runs only when CheckBox1 is checked. A transfertyp other than exactly "SFTP"
         ' or "FTP" uploads nothing.
@@ -310,6 +312,8 @@ fehler:
         Next
         FileClose()
 weiter:
+        ' An error from here on is not sent back to weiter, which would repeat it endlessly.
+        On Error Resume Next
 
         If Form1.CheckBox1.Checked = True Then 'nicht hochladen wenn arbeit offline (kein netz)
             Form1.Cursor = Cursors.WaitCursor

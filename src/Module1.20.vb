@@ -64,6 +64,8 @@ On Error GoTo Fehler
         Next
         FileClose()
 Ende:
+        ' An error from here on is not sent back to Ende, which would repeat it endlessly.
+        On Error Resume Next
         If Form1.CheckBox1.Checked = True Then
             Form1.Cursor = Cursors.WaitCursor
             If transfertyp = "SFTP" Then Call DateiHochladenSFTP()

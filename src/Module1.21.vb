@@ -351,16 +351,19 @@ weiter999444:
         Dim request As Net.FtpWebRequest = Net.WebRequest.Create(folder)
         request.Method = Net.WebRequestMethods.Ftp.ListDirectory
         request.Credentials = New Net.NetworkCredential(userName, password)
-        Dim reader As New StreamReader(request.GetResponse().GetResponseStream())
-        Dim filename As String = reader.ReadLine()
         Dim filenames As New List(Of String)
-        While filename IsNot Nothing
-            filenames.Add(filename)
-            If Right(filename, 4) <> ".trm" And filename <> "." And filename <> ".." And filename <> ".htaccess" And UCase(filename) <> "PDF" Then
-                Form24.DataGridView1.Rows.Add(filename)
-            End If
-            filename = reader.ReadLine()
-        End While
+        Using response As Net.WebResponse = request.GetResponse()
+            Using reader As New StreamReader(response.GetResponseStream())
+                Dim filename As String = reader.ReadLine()
+                While filename IsNot Nothing
+                    filenames.Add(filename)
+                    If Right(filename, 4) <> ".trm" And filename <> "." And filename <> ".." And filename <> ".htaccess" And UCase(filename) <> "PDF" Then
+                        Form24.DataGridView1.Rows.Add(filename)
+                    End If
+                    filename = reader.ReadLine()
+                End While
+            End Using
+        End Using
         Return filenames.ToArray()
     End Function
 

@@ -36,6 +36,7 @@ Partial Module Module1
             If file <> "." And file <> ".." And file <> ".htaccess" AndAlso LiegtImOrdner(heimpfad & "\backup", heimpfad & "\backup\" & file) Then My.Computer.Network.DownloadFile(FTPdomainadresseroot & "/" & FTPwebpfad & "/" & file, heimpfad & "\backup\" & file, FTPverzeichnisbenutzer, FTPverzeichnispasswort)
             file = reader.ReadLine
         End While
+        response2.Close()
 
         ' ftpfiles is never filled, so the returned array is always empty. Only the downloads
         ' happen.
@@ -160,7 +161,7 @@ fehlerDokumentDownloadenUW:
         Dim richtungrequest As FtpWebRequest
         Dim richtungresponse As FtpWebResponse
 
-        On Error Resume Next
+        On Error GoTo Fehler
 
         dokumentname = Form24.DataGridView1.Item(0, Form24.DataGridView1.CurrentRow.Index).Value
         If Microsoft.VisualBasic.Right(netzpfad, 1) <> "/" Then netzpfad = netzpfad & "/"
@@ -168,6 +169,14 @@ fehlerDokumentDownloadenUW:
         richtungrequest.Method = WebRequestMethods.Ftp.DeleteFile
         richtungrequest.Credentials = New NetworkCredential(FTPUserName, FTPPassword)
         richtungresponse = richtungrequest.GetResponse()
+        richtungresponse.Close()
+        Exit Sub
+Fehler:
+        If optionenglisch = 0 Then
+            MsgBox(ErrorToString, MsgBoxStyle.Critical, "ServerDateiLöschenFTP")
+        Else
+            MsgBox(ErrorToString, MsgBoxStyle.Critical, "Error")
+        End If
 
     End Sub
 
@@ -187,6 +196,7 @@ fehlerDokumentDownloadenUW:
         richtungrequest.Method = WebRequestMethods.Ftp.DeleteFile
         richtungrequest.Credentials = New NetworkCredential(FTPUserName, FTPPassword)
         richtungresponse = richtungrequest.GetResponse()
+        richtungresponse.Close()
 
     End Sub
 
@@ -218,6 +228,7 @@ fehlerDokumentDownloadenUW:
             If dokumentname <> "." And dokumentname <> ".." And dokumentname <> ".htaccess" Then ServerDateoLöschenRoutineFTP(dokumentname)
             dokumentname = reader.ReadLine
         End While
+        richtungresponse.Close()
 
     End Sub
 

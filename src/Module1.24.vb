@@ -45,7 +45,7 @@ Partial Module Module1
                     ' An hour text matching none of the branches below is shown without an am/pm
                     ' suffix.
                     If Mid(txt, 1, 2) = "00" Then
-                        txt = txt + " am"
+                        txt = "12" + Mid(txt, 3, 6) + " am"
                     ElseIf Mid(txt, 1, 2) = "01" Then
                         txt = txt + " am"
                     ElseIf Mid(txt, 1, 2) = "02" Then
@@ -121,7 +121,7 @@ Partial Module Module1
                     txt1 = tmp(bNr)
                     txt1 = Mid(txt1, 4, 2) & "/" & Mid(txt1, 1, 2) & "/" & Mid(txt1, 7, 4)
                     If Mid(txt, 1, 2) = "00" Then
-                        txt = txt + " am"
+                        txt = "12" + Mid(txt, 3, 6) + " am"
                     ElseIf Mid(txt, 1, 2) = "01" Then
                         txt = txt + " am"
                     ElseIf Mid(txt, 1, 2) = "02" Then
@@ -275,13 +275,18 @@ Partial Module Module1
         End If
     End Sub
     Public Sub ForumDateiZeitHochladenFTP()
-        ' Any upload error jumps to weiter. ForumDateiZeitSofortLöschen runs on both paths and the
-        ' error is not reported.
+        ' Any upload error jumps to weiter, where it is reported. ForumDateiZeitSofortLöschen runs
+        ' on both paths.
         On Error GoTo weiter
         My.Computer.Network.UploadFile(heimpfad & "/caldalix-web-ft.trm", FTPAdresse & "/" & FTPwebpfad & "/caldalix-web-ft.trm", FTPUserName, FTPPassword)
         ForumDateiZeitSofortLöschen()
         Exit Sub
 weiter:
+        If optionenglisch = 0 Then
+            MsgBox(ErrorToString, MsgBoxStyle.Critical, "ForumDateiZeitHochladenFTP")
+        Else
+            MsgBox(ErrorToString, MsgBoxStyle.Critical, "Error")
+        End If
         ForumDateiZeitSofortLöschen()
     End Sub
     Public Sub CloudDateiZeitHochladenFTP()
@@ -290,6 +295,11 @@ weiter:
         CloudDateiZeitSofortLöschen()
         Exit Sub
 weiter:
+        If optionenglisch = 0 Then
+            MsgBox(ErrorToString, MsgBoxStyle.Critical, "CloudDateiZeitHochladenFTP")
+        Else
+            MsgBox(ErrorToString, MsgBoxStyle.Critical, "Error")
+        End If
         CloudDateiZeitSofortLöschen()
     End Sub
     Public Sub ForumDateiZeitHochladenSFTP()
@@ -314,15 +324,20 @@ weiter:
                 ' The third argument False leaves the local file in place. The local path uses a
                 ' backslash, and the remote path is rooted at "/" plus SFTPwebpfad.
                 transferResult = session.PutFiles(heimpfad & "\caldalix-web-ft.trm", "/" & SFTPwebpfad & "/caldalix-web-ft.trm", False, transferOptions)
-                ' Check throws if any transfer failed. The empty Catch swallows that and any
-                ' connection or host-key error, so the caller gets no signal.
+                ' Check throws if any transfer failed. The Catch reports that and any connection or
+                ' host-key error.
                 transferResult.Check()
                 For Each transfer In transferResult.Transfers
                 Next
             End Using
         Catch ex As Exception
+            If optionenglisch = 0 Then
+                MsgBox(ErrorToString, MsgBoxStyle.Critical, "ForumDateiZeitHochladenSFTP")
+            Else
+                MsgBox(ErrorToString, MsgBoxStyle.Critical, "Error")
+            End If
         End Try
-        ' This runs after both success and failure, because the Try swallows every exception.
+        ' This runs after both success and failure, because the Catch does not rethrow.
         ForumDateiZeitSofortLöschen()
     End Sub
     Public Sub CloudDateiZeitHochladenSFTP()
@@ -347,6 +362,11 @@ weiter:
                 Next
             End Using
         Catch ex As Exception
+            If optionenglisch = 0 Then
+                MsgBox(ErrorToString, MsgBoxStyle.Critical, "CloudDateiZeitHochladenSFTP")
+            Else
+                MsgBox(ErrorToString, MsgBoxStyle.Critical, "Error")
+            End If
         End Try
         CloudDateiZeitSofortLöschen()
     End Sub

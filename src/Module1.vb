@@ -324,7 +324,7 @@ Fehlermeldung:
                 .UserName = SFTPUserName
                 .Password = SFTPPassword
                 ' The session only opens when the server's host key matches this fingerprint;
-                ' otherwise Open throws and the upload is skipped.
+                ' otherwise Open throws and the failed upload is reported below.
                 .SshHostKeyFingerprint = SFTPSshHostKeyFingerprint
             End With
 
@@ -352,7 +352,11 @@ Fehlermeldung:
             End Using
 
         Catch ex As Exception
-
+            If optionenglisch = 0 Then
+                MsgBox(ErrorToString, MsgBoxStyle.Critical, "DateiHochladenSFTP")
+            Else
+                MsgBox(ErrorToString, MsgBoxStyle.Critical, "Error")
+            End If
         End Try
 
         ' This runs after both a successful and a failed upload.
@@ -404,7 +408,7 @@ Fehlermeldung:
     Public Sub DateiHochladenFTP()
         On Error GoTo Fehlermeldung
         ' FTPAdresse must make the joined string an absolute URI including its scheme, or
-        ' UploadFile raises an error and the upload is skipped.
+        ' UploadFile raises an error and the failed upload is reported below.
         My.Computer.Network.UploadFile(heimpfad & "/" & webdatei, FTPAdresse & "/" & FTPwebpfad & "/" _
                                        & webdatei, FTPUserName, FTPPassword)
 
@@ -412,6 +416,11 @@ Fehlermeldung:
 
         Exit Sub
 Fehlermeldung:
+        If optionenglisch = 0 Then
+            MsgBox(ErrorToString, MsgBoxStyle.Critical, "DateiHochladenFTP")
+        Else
+            MsgBox(ErrorToString, MsgBoxStyle.Critical, "Error")
+        End If
         ' The file is removed on failure too, the same as after a successful upload.
         DateiSofortLöschen()
 

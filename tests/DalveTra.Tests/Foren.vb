@@ -180,11 +180,12 @@ Public Module Foren
             Prüfen(Dialoge.Gesehen.Last().Contains("Entfernen Sie das Zeichen '¤'"), "Meldung zu ¤")
             Gleich("", ServerZelle(8, 1, 1), "Mit ¤ wird nichts eingetragen")
 
-            ' Kommt der Eintrag nicht auf den Server, fehlt er nach dem Neuladen.
+            ' Kommt der Eintrag nicht auf den Server, wird das gemeldet, und er fehlt nach dem Neuladen.
             SFTPSshHostKeyFingerprint = "ssh-ed25519 255 AAAAAAAAAAAAAAAAAAAAAAAAAAAAAAAAAAAAAAAAAAA"
-            Dialoge.Klicken("OK")
+            Dialoge.Klicken("OK", "OK")
             Schreiben(1, 1, "Verloren")
             SFTPSshHostKeyFingerprint = schlüssel
+            Prüfen(Dialoge.Gesehen(Dialoge.Gesehen.Count - 2).Contains("DateiHochladenSFTP"), "Meldung zum fehlgeschlagenen Hochladen")
             Prüfen(Dialoge.Gesehen.Last().Contains("Der Eintrag wurde nicht angenommen"), "Meldung zum abgelehnten Eintrag")
             Prüfen(F1().RichTextBox1.BackColor = Color.OrangeRed, "Das Textfeld wird rot")
 

@@ -129,9 +129,21 @@ Public Module Serverkonfiguration
         VersionBestimmen()
         forumname = "Geändert"
         DateiSpeichern()
+        Dialoge.Klicken("OK")
         DateiHochladenSFTP()
         SFTPSshHostKeyFingerprint = schlüssel
         Prüfen(vorher.SequenceEqual(File.ReadAllBytes(Serverdatei("caldalix-web-04.trm"))), "Mit falschem Hostschlüssel darf sich die Datei nicht ändern")
+        Prüfen(Dialoge.Gesehen.Last().Contains("DateiHochladenSFTP"), "Meldung zum abgelehnten Hochladen über SFTP")
+
+        ' Über FTP mit falschem Passwort: ebenso gemeldet, die Datei bleibt.
+        Dim ftppasswort = FTPPassword
+        FTPPassword = "falsch"
+        DateiSpeichern()
+        Dialoge.Klicken("OK")
+        DateiHochladenFTP()
+        FTPPassword = ftppasswort
+        Prüfen(vorher.SequenceEqual(File.ReadAllBytes(Serverdatei("caldalix-web-04.trm"))), "Mit falschem FTP-Passwort darf sich die Datei nicht ändern")
+        Prüfen(Dialoge.Gesehen.Last().Contains("DateiHochladenFTP"), "Meldung zum abgelehnten Hochladen über FTP")
     End Sub
 
 End Module
