@@ -4,12 +4,12 @@ Partial Module Module1
 
 
     ''' <summary>
-    ''' Sets idadresseblockflagge to 1 and locks Form4's buttons when benutzeripadresse is not in
-    ''' IPAdressGesamtliste. Otherwise it sets the flag to 0 and unlocks them.
+    ''' Sets idadresseblockflagge to 1 and locks Form4's buttons when benutzeripadresse is empty or
+    ''' not a whole line of IPAdressGesamtliste. Otherwise it sets the flag to 0 and unlocks them.
     ''' </summary>
     Sub IPAdressePrüfen()
-        ' This is a substring search in the whole list text, not a comparison line by line.
-        If InStr(IPAdressGesamtliste, benutzeripadresse) = 0 Then
+        ' The address must equal one whole line of the list; part of a line does not count.
+        If benutzeripadresse = "" Or InStr(vbCrLf & IPAdressGesamtliste & vbCrLf, vbCrLf & benutzeripadresse & vbCrLf) = 0 Then
             idadresseblockflagge = 1
             Form4.Button1.Enabled = False
             Form4.Button2.Enabled = False
@@ -140,8 +140,8 @@ Partial Module Module1
                     ' Right keeps 4 - 2 - 1 = 1 character, "b".
                     servertext = Right(servertext, Len(servertext) - steuerschalter - 1)
                 End If
-                If InStr(einzeladresse, benutzeripadresse) Then
-                    ' From here on, benutzeripadresse holds the whole matching list line.
+                If einzeladresse = benutzeripadresse Then
+                    ' From here on, benutzeripadresse holds the matching list line.
                     benutzeripadresse = einzeladresse
                     If Right(benutzeripadresse, 2) = Chr(13) + Chr(10) Then
                         benutzeripadresse = Left(benutzeripadresse, Len(benutzeripadresse) - 2)
@@ -310,7 +310,8 @@ Partial Module Module1
             Next
         Next
         'doppelte externen
-        For zaehler1 = 1 To zaehler
+        ' Backwards, so that after a shift the slot below is compared with the same name again.
+        For zaehler1 = zaehler To 1 Step -1
             If UCase(benutzername(zaehler1)) = UCase(benutzername(zaehler1 + 1)) Then
                 For zaehler2 = zaehler1 To zaehler
                     benutzername(zaehler2) = benutzername(zaehler2 + 1)

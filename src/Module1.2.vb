@@ -66,11 +66,12 @@ Partial Module Module1
             LadeProzess()
         End If
 
-        ' If the load found no file, the entry is dropped and forumneuflagge stays at 1.
+        ' If the load found no file, the entry is dropped, forumneuflagge stays at 1 and the load
+        ' block is released.
         If keinedateiflagge = 1 Then
 
             forumneuflagge = 1
-
+            dateiladenblockflagge = 0
             Exit Sub
 
         End If
@@ -243,7 +244,7 @@ Partial Module Module1
         positionnutzer = InStr(gesamttext, "¤")
         If positionnutzer <> 0 Then
             zeigebenutzer = Left(gesamttext, positionnutzer - 1)
-            gesamttext = Right(gesamttext, (Len(gesamttext) - positionnutzer) - 1)
+            gesamttext = Right(gesamttext, Len(gesamttext) - positionnutzer)
         End If
 
         positionzeit = InStr(gesamttext, "¤")

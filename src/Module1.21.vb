@@ -212,8 +212,8 @@ Partial Module Module1
         meineaktuellezelleY = zelleY
 
         zeigebild = "0"
-        ' The cell reads: flag character, "¤", user, "¤", one extra character, time, "¤", text,
-        ' optionally a tab and more. "0¤u1¤ 10:15¤Hi" gives user "u1", time "10:15", text "Hi".
+        ' The cell reads: flag character, "¤", user, "¤", time, "¤", text, optionally a tab and
+        ' more. "0¤u1¤10:15¤Hi" gives user "u1", time "10:15", text "Hi".
         Dim bildinhalt = InStr(intext, "¤")
         If bildinhalt <> 0 Then
             zeigebild = Left(intext, 1)
@@ -230,8 +230,8 @@ Partial Module Module1
         Dim intextbenutzer = InStr(intext, "¤")
         If intextbenutzer <> 0 Then
             zeigebenutzer = Left(intext, intextbenutzer - 1)
-            ' Drops the user, the "¤" and one further character.
-            intext = Right(intext, Len(intext) - intextbenutzer - 1)
+            ' Drops the user and the "¤".
+            intext = Right(intext, Len(intext) - intextbenutzer)
         End If
         Dim intextzeit = InStr(intext, "¤")
         If intextzeit <> 0 Then

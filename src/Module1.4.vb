@@ -97,7 +97,7 @@ L0:     wiederholenzähler = wiederholenzähler + 1
                 LZposition2 = InStr(lz, "¤")
                 If LZposition2 <> 0 Then
                     zeigebenutzer = Left(lz, LZposition2 - 1)
-                    lz = Right(lz, Len(lz) - LZposition2 - 1)
+                    lz = Right(lz, Len(lz) - LZposition2)
                 End If
                 LZposition3 = InStr(lz, "¤")
                 If LZposition3 <> 0 Then

@@ -52,7 +52,7 @@ Partial Module Module1
                     strBenutzerDB = "0"
                 End If
                 ' Every entry adds exactly one grid row, so position N of n matches row N-1.
-                Mid(n, intZeileDB, 1) = strBenutzerDB
+                If intZeileDB <= 1000 Then Mid(n, intZeileDB, 1) = strBenutzerDB
                 ' If a field's ¤ is missing, that field keeps the value from the previous entry.
                 intPositionZeit = InStr(bemerkungsZeile, "¤")
                 If intPositionZeit <> 0 Then
@@ -72,7 +72,7 @@ Partial Module Module1
                     ' 12 to 19 are the time.
                     strDatum = Mid(strEintragDB, 12, 8)
                     If Mid(strDatum, 1, 2) = "00" Then
-                        strDatum = strDatum + " am"
+                        strDatum = "12" + Mid(strDatum, 3, 6) + " am"
                     ElseIf Mid(strDatum, 1, 2) = "01" Then
                         strDatum = strDatum + " am"
                     ElseIf Mid(strDatum, 1, 2) = "02" Then

@@ -53,7 +53,7 @@ Partial Module Module1
         ' From here to the end of the sub, any failing statement is skipped silently and execution
         ' goes on with the next one, including the array stores and progress bar updates below.
         On Error Resume Next
-        AppActivate(System.Diagnostics.Process.GetCurrentProcess.MainModule.FileName)
+        AppActivate(System.Diagnostics.Process.GetCurrentProcess.Id)
         Form10.Activate()
         ' Lets Form10 paint and show the welcome text before the downloads below block the UI
         ' thread.
@@ -481,7 +481,7 @@ ausblenden:
         forumdateizeitalt = forumdateizeit
 
         On Error Resume Next
-        AppActivate(System.Diagnostics.Process.GetCurrentProcess.MainModule.FileName)
+        AppActivate(System.Diagnostics.Process.GetCurrentProcess.Id)
         Form4.Activate()
 
     End Sub

@@ -189,7 +189,7 @@ fehler:
         ' 30-pixel rows below; other values get 18.
         If schriftformat = "klein" Then
             Form1.DataGridView1.DefaultCellStyle.Font = New Font("Arial", 8)
-            Form1.DataGridView2.DefaultCellStyle.Font = New Font("Arial", 16)
+            Form1.DataGridView2.DefaultCellStyle.Font = New Font("Arial", 8)
             Form1.PictureBox2.Image = Form1.PictureBox34.Image
             Form1.PictureBox3.Image = Form1.PictureBox33.Image
             Form1.PictureBox4.Image = Form1.PictureBox32.Image

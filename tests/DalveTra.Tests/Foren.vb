@@ -288,4 +288,24 @@ Public Module Foren
         Prüfen(CType(F1().DataGridView1.Rows(7).Cells(6), DalveTra.Module2.TextAndImageCell).Image Is F1().PictureBox3.Image, "Bild für Code 2")
     End Sub
 
+    <Test>
+    Public Sub EintragOhneForumsdateiGibtDasLadenFrei()
+        ForumEinrichten(7, "Tafel")
+        ForumÖffnen(7, 2, "schreiben7")
+        Dim datei = Serverdatei("caldalix-web-07.trm")
+        Dim inhalt = File.ReadAllText(datei)
+        ' Erst kommt die Forumsdatei nur mit ihrem Kopf an, dann fehlt sie ganz.
+        File.WriteAllText(datei, String.Join(vbCrLf, File.ReadAllLines(datei).Take(11)) & vbCrLf)
+        Schreiben(1, 1, "Erster")
+        File.Move(datei, datei & ".weg")
+        Dialoge.Klicken("OK")
+        Schreiben(1, 1, "Zweiter")
+        Prüfen(Dialoge.Gesehen.Last().Contains("nicht verfügbar"), "Meldung zur fehlenden Forumsdatei")
+        ' Ist die Datei wieder da, lädt die Live-Aktualisierung den Eintrag eines anderen.
+        File.Move(datei & ".weg", datei)
+        File.WriteAllText(datei, inhalt)
+        FremderEintrag(7, 6, 7, "2", "Von Bernd")
+        Prüfen(Warten(Function() CStr(F1().DataGridView1.Item(6, 7).Value) = "Von Bernd", 20), "Nach dem Eintrag ohne Forumsdatei wird nicht mehr geladen")
+    End Sub
+
 End Module

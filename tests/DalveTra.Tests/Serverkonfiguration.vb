@@ -134,4 +134,31 @@ Public Module Serverkonfiguration
         Prüfen(vorher.SequenceEqual(File.ReadAllBytes(Serverdatei("caldalix-web-04.trm"))), "Mit falschem Hostschlüssel darf sich die Datei nicht ändern")
     End Sub
 
+    <Test>
+    Public Sub AdresslisteNimmtNurGanzeAdressen()
+        EinstellungenLaden()
+        If File.Exists(Serverdatei("caldalix-web-ip.trm")) Then File.Delete(Serverdatei("caldalix-web-ip.trm"))
+        Dim adresse = benutzeripadresse
+        Dialoge.Klicken("OK")
+        Dialoge.Bedienen("Form21", Sub(f)
+                                       Steuerelement(Of TextBox)(f, "TextBox1").Text = adresse & "0"
+                                       f.BeginInvoke(New MethodInvoker(Sub()
+                                                                           Steuerelement(Of Button)(f, "Button1").PerformClick()
+                                                                           Steuerelement(Of Button)(f, "Button3").PerformClick()
+                                                                       End Sub))
+                                   End Sub)
+        DalveTra.My.MyProject.Forms.Form21.ShowDialog()
+        optionzugriffipabhängig = "1"
+        Try
+            Form4Vorbereiten()
+            Prüfen(Not F4().Button1.Enabled, "Eine Adresse, die nur Teil einer Zeile der Liste ist, hat keinen Zugriff")
+            benutzeripadresse = ""
+            Form4Vorbereiten()
+            Prüfen(Not F4().Button1.Enabled, "Ohne Adresse kein Zugriff")
+        Finally
+            optionzugriffipabhängig = "0"
+            benutzeripadresse = adresse
+        End Try
+    End Sub
+
 End Module
