@@ -155,6 +155,9 @@ Public Module Serverkonfiguration
             benutzeripadresse = ""
             Form4Vorbereiten()
             Prüfen(Not F4().Button1.Enabled, "Ohne Adresse kein Zugriff")
+            benutzeripadresse = adresse & "0"
+            Form4Vorbereiten()
+            Prüfen(F4().Button1.Enabled, "Die ganze Zeile der Liste hat Zugriff")
         Finally
             optionzugriffipabhängig = "0"
             benutzeripadresse = adresse
