@@ -352,11 +352,11 @@ Public Class Form15
 
         Me.Cursor = Cursors.WaitCursor
 
-        ' MkDir fails when the folder already exists, and that error is skipped here. From this
-        ' point every later error in this procedure is skipped too, so a failed backup gives no
-        ' message.
+        ' MkDir fails when the folder already exists, and that error is skipped here. Every later
+        ' error jumps to L0, which shows it and resets the cursor.
         On Error Resume Next
         MkDir(heimpfad & "\backup")
+        On Error GoTo L0
 
         For Each loDatei As String In My.Computer.FileSystem.GetFiles(heimpfad & "\backup", FileIO.SearchOption.SearchAllSubDirectories, "*.*")
             My.Computer.FileSystem.DeleteFile(loDatei)
@@ -372,6 +372,14 @@ Public Class Form15
 
         Me.Cursor = Cursors.Default
 
+        Exit Sub
+L0:
+        Me.Cursor = Cursors.Default
+        If optionenglisch = 0 Then
+            MsgBox(ErrorToString(), vbCritical, "Fehler")
+        Else
+            MsgBox(ErrorToString(), vbCritical, "Error")
+        End If
     End Sub
 
     ''' <summary>
@@ -453,8 +461,8 @@ Public Class Form15
             ' Loop to save all backup file onto the web-Server
             For Each annehmender_Dateiname As String In My.Computer.FileSystem.GetFiles(heimpfad & "\backup", FileIO.SearchOption.SearchAllSubDirectories, "*.*")
 
-                ' Each file gets its own session. An error for one file is caught with no message,
-                ' and the loop goes on with the next file.
+                ' Each file gets its own session. An error for one file is shown, and the restore
+                ' stops there.
                 Try
 
                     ' Setup session options
@@ -499,20 +507,26 @@ Public Class Form15
                     End Using
 
                 Catch ex As Exception
+                    MsgBox(ErrorToString(), 16, "Fehler")
+                    Exit For
                 End Try
 
             Next
         Else
             ' The FTP branch uses the same order: delete on the server, then upload flat by file
-            ' name.
-            AlleServerDateienLöschenFTP()
-            For Each loDatei As String In My.Computer.FileSystem.GetFiles(heimpfad & "\backup", FileIO.SearchOption.SearchAllSubDirectories, "*.*")
-                For i = Len(loDatei) To 1 Step -1
-                    If Mid(loDatei, i, 1) = "\" Or Mid(loDatei, i, 1) = "/" Then Exit For
-                Next i
-                a = Microsoft.VisualBasic.Right(loDatei, Len(loDatei) - i)
-                My.Computer.Network.UploadFile(loDatei, FTPAdresse & "/" & FTPwebpfad & "/" & a, FTPUserName, FTPPassword)
-            Next
+            ' name. The first error is shown and stops the restore.
+            Try
+                AlleServerDateienLöschenFTP()
+                For Each loDatei As String In My.Computer.FileSystem.GetFiles(heimpfad & "\backup", FileIO.SearchOption.SearchAllSubDirectories, "*.*")
+                    For i = Len(loDatei) To 1 Step -1
+                        If Mid(loDatei, i, 1) = "\" Or Mid(loDatei, i, 1) = "/" Then Exit For
+                    Next i
+                    a = Microsoft.VisualBasic.Right(loDatei, Len(loDatei) - i)
+                    My.Computer.Network.UploadFile(loDatei, FTPAdresse & "/" & FTPwebpfad & "/" & a, FTPUserName, FTPPassword)
+                Next
+            Catch ex As Exception
+                MsgBox(ErrorToString(), 16, "Fehler")
+            End Try
         End If
 
         Me.Cursor = Cursors.Default
@@ -527,12 +541,11 @@ Public Class Form15
         On Error GoTo L0
         ' The marker file's date and time stand for the date of the whole backup. If the file is
         ' missing, the error jumps to L0.
-        backupdatum = FileSystem.FileDateTime(heimpfad & "\backup\" & "caldalix-web-00.trm")
+        backupdatum = FileSystem.FileDateTime(heimpfad & "\backup\" & "caldalix-web-00.trm").ToString("dd.MM.yyyy HH:mm:ss", Globalization.CultureInfo.InvariantCulture)
 
         If optionenglisch = 1 Then
-            ' The positions assume the Date turns into text as "dd.MM.yyyy HH:mm:ss". In that form
-            ' the day is at 1, the month at 4, the year at 7 and the time at 12. With other
-            ' regional settings the pieces are cut from the wrong places.
+            ' The Date is text as "dd.MM.yyyy HH:mm:ss", whatever the regional settings. In that
+            ' form the day is at 1, the month at 4, the year at 7 and the time at 12.
             Dim TZeitstunde As String = Mid(backupdatum, 12, 8)
             backupdatum = Mid(backupdatum, 4, 2) + "/" + Mid(backupdatum, 1, 2) + "/" + Mid(backupdatum, 7, 4)
             ' Converts the 24-hour time. "14:05:09" becomes "02:05:09 pm", "12" gets pm, and hours

@@ -247,8 +247,9 @@ Public Class Form22
         forumnummer = -2
         VersionBestimmen()
 
-        ' Any error while writing or uploading jumps to Fehler, which closes the file. The success
-        ' message and Me.Close are then skipped, and the form stays open.
+        ' Any error while writing or uploading jumps to Fehler, which closes the file, resets the
+        ' cursor and shows the error. The success message and Me.Close are then skipped, and the
+        ' form stays open.
         On Error GoTo Fehler
         ' OpenMode.Output truncates the file, so only the "CALDALIX-WebFile" header and a line break
         ' remain. That empties the list.
@@ -281,6 +282,12 @@ Public Class Form22
         Exit Sub
 Fehler:
         FileClose()
+        Form1.Cursor = System.Windows.Forms.Cursors.Default
+        If optionenglisch = 0 Then
+            MsgBox(ErrorToString(), MsgBoxStyle.Critical, "Liste angemeldeter Benutzer")
+        Else
+            MsgBox(ErrorToString(), MsgBoxStyle.Critical, "Users Logged On")
+        End If
     End Sub
 
 
@@ -325,6 +332,12 @@ Fehler:
         Exit Sub
 Fehler:
         FileClose()
+        Form1.Cursor = System.Windows.Forms.Cursors.Default
+        If optionenglisch = 0 Then
+            MsgBox(ErrorToString(), MsgBoxStyle.Critical, "Liste abgemeldeter Benutzer")
+        Else
+            MsgBox(ErrorToString(), MsgBoxStyle.Critical, "Users Logged Out")
+        End If
     End Sub
 
 

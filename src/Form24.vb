@@ -148,7 +148,8 @@ Public Class Form24
         Exit Sub
 
 L0:
-
+        webdatei = newwebdatei
+        Me.Cursor = Cursors.Default
         If optionenglisch = 0 Then
             Response = MsgBox("Der Dateitransfer ist fehlgeschlagen.", vbCritical, "Dokument in CALDALIX-Web-Client Speichern")
         Else
@@ -214,7 +215,7 @@ L0:
         If e.Button = Windows.Forms.MouseButtons.Right Then
             If Button3.Enabled Then
 
-                Button3Drücken()
+                Button3_Click(sender, e)
 
             End If
         End If
@@ -331,6 +332,7 @@ L0:
 
 L0:
         webdatei = newwebdatei
+        Me.Cursor = Cursors.Default
         If optionenglisch = 0 Then
             MsgBox(ErrorToString(), vbCritical, "FehlerDokumentUmbenennen")
         Else
@@ -375,7 +377,7 @@ L0:
                 Else
                     MsgBox("The forum Web-Client-Document-Server is offline.", vbExclamation, "Forum offline")
                 End If
-
+                Exit Sub
             End If
 
             DokumenteAufServerAnzeigen()

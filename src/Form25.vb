@@ -74,9 +74,9 @@ Public Class Form25
 
 
         End If
-        RadioButton2.Checked = True
+        If RadioButton2.Enabled Then RadioButton2.Checked = True
 
-        TextBox1.Text = passwortspeicher(21, 2)
+        If RadioButton1.Checked Then TextBox1.Text = passwortspeicher(21, 1) Else TextBox1.Text = passwortspeicher(21, 2)
 
     End Sub
     Sub Button1DrueckenForm25()
@@ -157,7 +157,7 @@ Public Class Form25
 
     Private Sub TextBox1_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles TextBox1.KeyDown
         If e.KeyCode = Keys.Enter Then
-            Button1DrueckenForm25()
+            Button1_Click(sender, e)
         End If
 
     End Sub

@@ -390,4 +390,70 @@ Public Module Dokumente
         End Try
     End Sub
 
+    <Test>
+    Public Sub RechtsklickEinesNichtAdminsLöschtNicht()
+        Einrichten("bleibt.txt")
+        Try
+            ' Der Admin meldet sich danach in einem Forum als Schreiber an; Button3 bleibt aktiv.
+            Anmelden(Admin)
+            benutzertyp = "schreiben"
+            Dialoge.Klicken("OK")
+            Maus("OnCellMouseClick", New DataGridViewCellMouseEventArgs(0, Zeile("bleibt.txt"), 1, 1, New MouseEventArgs(MouseButtons.Right, 1, 1, 1, 0)))
+            Prüfen(Gesehen("Nur Administratoren dürfen Dokumente"), "Keine Meldung für Nicht-Admins: " & String.Join(" / ", Dialoge.Gesehen))
+            Prüfen(File.Exists(Serverdatei("bleibt.txt")), "Der Rechtsklick eines Nicht-Admins hat gelöscht")
+        Finally
+            Aufräumen()
+        End Try
+    End Sub
+
+    <Test>
+    Public Sub OfflineIstNurDerAdminVorgewählt()
+        Einrichten()
+        Dim gespeichert = {passwortspeicher(21, 1), passwortspeicher(21, 2)}
+        Dim gewählt = "", text = ""
+        Try
+            ServerForumSchreiben(False)
+            passwortspeicher(21, 1) = Passwort(Admin) : passwortspeicher(21, 2) = Passwort(Schreiber)
+            Dialoge.Bedienen("Form25", Sub(f)
+                                           gewählt = String.Join(",", From r In {Admin, Schreiber, Leser} Where Steuerelement(Of RadioButton)(f, r).Checked)
+                                           text = Steuerelement(Of TextBox)(f, "TextBox1").Text
+                                           KnopfDrücken(f, "Button2")
+                                       End Sub)
+            DalveTra.My.MyProject.Forms.Form4.Show()
+            DalveTra.My.MyProject.Forms.Form4.Button24.PerformClick()
+            Gleich(Admin, gewählt, "Offline gewählte Anmeldung")
+            Gleich(Passwort(Admin), text, "Offline eingesetztes Passwort")
+            Sauber()
+        Finally
+            passwortspeicher(21, 1) = gespeichert(0) : passwortspeicher(21, 2) = gespeichert(1)
+            ServerForumSchreiben(True)
+            Aufräumen()
+        End Try
+    End Sub
+
+    <Test>
+    Public Sub EnterMeldetWieOKAn()
+        Einrichten()
+        Try
+            ' Offline wird ein Schreiber, der mit Enter bestätigt, beim nächsten Takt abgemeldet.
+            ServerForumSchreiben(False)
+            cloudofflineflagge = 0
+            Dialoge.Bedienen("Form25", Sub(f)
+                                           Steuerelement(Of RadioButton)(f, Schreiber).Checked = True
+                                           Dim feld = Steuerelement(Of TextBox)(f, "TextBox1")
+                                           feld.Text = Passwort(Schreiber)
+                                           f.BeginInvoke(New MethodInvoker(Sub() GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(feld, {New KeyEventArgs(Keys.Enter)})))
+                                       End Sub)
+            Dialoge.Klicken("OK")
+            DalveTra.My.MyProject.Forms.Form4.Show()
+            DalveTra.My.MyProject.Forms.Form4.Button24.PerformClick()
+            Prüfen(Warten(Function() Not F24().Visible, 25), "Nach Enter bleibt der Schreiber offline angemeldet")
+            Prüfen(Gesehen("Dokumente-Server ist offline"), "Keine Meldung nach Enter")
+            Sauber()
+        Finally
+            ServerForumSchreiben(True)
+            Aufräumen()
+        End Try
+    End Sub
+
 End Module

@@ -134,4 +134,36 @@ Public Module Serverkonfiguration
         Prüfen(vorher.SequenceEqual(File.ReadAllBytes(Serverdatei("caldalix-web-04.trm"))), "Mit falschem Hostschlüssel darf sich die Datei nicht ändern")
     End Sub
 
+    <Test>
+    Public Sub FehlerBeimSichernUndEinspielenWerdenGemeldet()
+        EinstellungenLaden()
+        Form15Knopf("Button1")
+        Prüfen(File.Exists(LokaleDatei("backup/caldalix-web-00.trm")), "Keine Sicherung")
+        Dim schlüssel = SFTPSshHostKeyFingerprint, passwort = FTPPassword
+        Try
+            ' SFTP: Löschen und Hochladen scheitern am falschen Hostschlüssel, beides wird gemeldet.
+            SFTPSshHostKeyFingerprint = "ssh-ed25519 255 AAAAAAAAAAAAAAAAAAAAAAAAAAAAAAAAAAAAAAAAAAA"
+            Form15Knopf("Button2", "Ja", "OK", "OK")
+            SFTPSshHostKeyFingerprint = schlüssel
+            Gleich(0, Dialoge.Offen(), "SFTP-Einspielen: gemeldete Fehler " & String.Join(" / ", Dialoge.Gesehen))
+            ' FTP mit falschem Passwort: Einspielen und Sichern melden den Fehler und setzen den Cursor zurück.
+            ' Ein neues Form15 gibt für FTP seine Knöpfe 3 und 4 frei.
+            transfertyp = "FTP"
+            FTPPassword = "falsch"
+            DalveTra.My.MyProject.Forms.Form15 = Nothing
+            Dim f15 = DalveTra.My.MyProject.Forms.Form15
+            Form15Knopf("Button3", "Ja", "OK")
+            Gleich(0, Dialoge.Offen(), "FTP-Einspielen: gemeldete Fehler " & String.Join(" / ", Dialoge.Gesehen))
+            Prüfen(f15.Cursor Is Cursors.Default, "Cursor nach dem FTP-Einspielen")
+            Form15Knopf("Button4", "OK")
+            Gleich(0, Dialoge.Offen(), "FTP-Sichern: gemeldete Fehler " & String.Join(" / ", Dialoge.Gesehen))
+            Prüfen(f15.Cursor Is Cursors.Default, "Cursor nach dem FTP-Sichern")
+        Finally
+            SFTPSshHostKeyFingerprint = schlüssel
+            FTPPassword = passwort
+            transfertyp = "SFTP"
+            DalveTra.My.MyProject.Forms.Form15 = Nothing
+        End Try
+    End Sub
+
 End Module

@@ -256,4 +256,40 @@ Public Module Verwaltung
         Sauber()
     End Sub
 
+    <Test>
+    Public Sub ListeLöschenMeldetEinenSchreibfehler()
+        EinstellungenLaden()
+        Dim fremd = Environment.UserName & " (" & Fremdadresse & ")"
+        Dim listen = {"caldalix-web-in.trm", "caldalix-web-ex.trm"}
+        ListenAnlegen(Fremdadresse)
+        ForumEinrichten(9, "Chor")
+        ForumÖffnen(9, 1, "admin9")
+        Klick(F1().Label29)
+        cpamasterfreischaltung = 1
+        Try
+            ' Die lokalen Listen sind nicht beschreibbar: an ihrer Stelle steht ein Ordner.
+            Benutzerlisten(Sub(f)
+                               For Each name In listen
+                                   File.Delete(LokaleDatei(name))
+                                   Directory.CreateDirectory(LokaleDatei(name))
+                               Next
+                               Dialoge.Klicken("Ja", "OK")
+                               Dialoge.Bedienen("Form22", Sub(g)
+                                                              Dialoge.Klicken("Ja", "OK")
+                                                              Dialoge.Bedienen("Form22", Sub(h) h.Close())
+                                                              KnopfDrücken(g, "Button4")
+                                                          End Sub)
+                               KnopfDrücken(f, "Button2")
+                           End Sub)
+        Finally
+            cpamasterfreischaltung = 0
+            For Each name In listen
+                If Directory.Exists(LokaleDatei(name)) Then Directory.Delete(LokaleDatei(name))
+            Next
+        End Try
+        Gleich(0, Dialoge.Offen(), "Gemeldete Fehler beim Löschen der Listen: " & String.Join(" / ", Dialoge.Gesehen))
+        Prüfen(ServerZeilen("caldalix-web-in.trm").Contains(fremd), "Die Anmeldeliste des Servers wurde geleert")
+        Sauber()
+    End Sub
+
 End Module
