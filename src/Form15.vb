@@ -548,10 +548,10 @@ L0:
             ' form the day is at 1, the month at 4, the year at 7 and the time at 12.
             Dim TZeitstunde As String = Mid(backupdatum, 12, 8)
             backupdatum = Mid(backupdatum, 4, 2) + "/" + Mid(backupdatum, 1, 2) + "/" + Mid(backupdatum, 7, 4)
-            ' Converts the 24-hour time. "14:05:09" becomes "02:05:09 pm", "12" gets pm, and hours
-            ' "00" to "11" keep their digits and get am.
+            ' Converts the 24-hour time. "14:05:09" becomes "02:05:09 pm", "12" gets pm, "00"
+            ' becomes "12" with am, and hours "01" to "11" keep their digits and get am.
             If Mid(TZeitstunde, 1, 2) = "00" Then
-                TZeitstunde = TZeitstunde + " am"
+                TZeitstunde = "12" + Mid(TZeitstunde, 3, 6) + " am"
             ElseIf Mid(TZeitstunde, 1, 2) = "01" Then
                 TZeitstunde = TZeitstunde + " am"
             ElseIf Mid(TZeitstunde, 1, 2) = "02" Then

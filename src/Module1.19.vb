@@ -183,9 +183,9 @@ fehler:
         Next i
 
         ' After sorting, names that are equal ignoring case sit next to each other. The entry at i
-        ' is overwritten by the one after it, and an empty slot moves up to the end. Each of the
-        ' two passes takes out at most one entry per position.
-        For i = 1 To ak 'doppelte einträge auf falschen namen rausschmeißen
+        ' is overwritten by the one after it, and an empty slot moves up to the end. The first pass
+        ' runs backwards, so that after a shift the slot below is compared with the same name again.
+        For i = ak To 1 Step -1 'doppelte einträge auf falschen namen rausschmeißen
             If UCase(benutzername(i)) = UCase(benutzername(i + 1)) Then
                 For j = i To ak
                     benutzername(j) = benutzername(j + 1)
