@@ -62,12 +62,17 @@ Public Module Dokumente
         VersionBestimmen()
     End Sub
 
-    ''' <summary>Form4.Button24, in Form25 Rolle und Passwort, OK; danach ist Form24 offen.</summary>
-    Private Sub Anmelden(ByVal rolle As String)
+    ''' <summary>Form4.Button24, in Form25 Rolle und Passwort, OK (oder Enter im Passwortfeld); danach ist Form24 offen.</summary>
+    Private Sub Anmelden(ByVal rolle As String, Optional ByVal mitEnter As Boolean = False)
         Dialoge.Bedienen("Form25", Sub(f)
                                        Steuerelement(Of RadioButton)(f, rolle).Checked = True
-                                       Steuerelement(Of TextBox)(f, "TextBox1").Text = Passwort(rolle)
-                                       KnopfDrücken(f, "Button1")
+                                       Dim feld = Steuerelement(Of TextBox)(f, "TextBox1")
+                                       feld.Text = Passwort(rolle)
+                                       If mitEnter Then
+                                           f.BeginInvoke(New MethodInvoker(Sub() GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(feld, {New KeyEventArgs(Keys.Enter)})))
+                                       Else
+                                           KnopfDrücken(f, "Button1")
+                                       End If
                                    End Sub)
         DalveTra.My.MyProject.Forms.Form4.Show()
         DalveTra.My.MyProject.Forms.Form4.Button24.PerformClick()
@@ -438,15 +443,8 @@ Public Module Dokumente
             ' Offline wird ein Schreiber, der mit Enter bestätigt, beim nächsten Takt abgemeldet.
             ServerForumSchreiben(False)
             cloudofflineflagge = 0
-            Dialoge.Bedienen("Form25", Sub(f)
-                                           Steuerelement(Of RadioButton)(f, Schreiber).Checked = True
-                                           Dim feld = Steuerelement(Of TextBox)(f, "TextBox1")
-                                           feld.Text = Passwort(Schreiber)
-                                           f.BeginInvoke(New MethodInvoker(Sub() GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(feld, {New KeyEventArgs(Keys.Enter)})))
-                                       End Sub)
+            Anmelden(Schreiber, True)
             Dialoge.Klicken("OK")
-            DalveTra.My.MyProject.Forms.Form4.Show()
-            DalveTra.My.MyProject.Forms.Form4.Button24.PerformClick()
             Prüfen(Warten(Function() Not F24().Visible, 25), "Nach Enter bleibt der Schreiber offline angemeldet")
             Prüfen(Gesehen("Dokumente-Server ist offline"), "Keine Meldung nach Enter")
             Sauber()
