@@ -397,7 +397,7 @@ L0:
         If Response = vbNo Then Exit Sub
 
         Me.Cursor = Cursors.WaitCursor
-        Module2_AutoSuch.RoutineStarten()
+        Module2_AutoSuch.LokaleDokumenteLöschen()
         Me.Cursor = Cursors.Default
 
     End Sub

@@ -184,7 +184,7 @@ Fehler:
     ''' On Error Resume Next swallows a failed delete. A file that cannot be removed therefore does
     ''' not stop the loop in AlleServerDateienLöschenFTP.
     ''' </summary>
-    Public Sub ServerDateoLöschenRoutineFTP(ByVal dokumentname As String)
+    Public Sub ServerDateiLöschenRoutineFTP(ByVal dokumentname As String)
 
         Dim richtungrequest As FtpWebRequest
         Dim richtungresponse As FtpWebResponse
@@ -225,7 +225,7 @@ Fehler:
 
         While dokumentname IsNot Nothing
             ' .htaccess is skipped, so the file that protects the directory stays on the server.
-            If dokumentname <> "." And dokumentname <> ".." And dokumentname <> ".htaccess" Then ServerDateoLöschenRoutineFTP(dokumentname)
+            If dokumentname <> "." And dokumentname <> ".." And dokumentname <> ".htaccess" Then ServerDateiLöschenRoutineFTP(dokumentname)
             dokumentname = reader.ReadLine
         End While
         richtungresponse.Close()

@@ -5,7 +5,7 @@ Partial Module Module1
     Public Form27schongezeigtflagge As Object
     Public zeigeauchForm15flagge As Object
 
-    Public Sub PrüfeDalveTraKonfigruation()
+    Public Sub PrüfeDalveTraKonfiguration()
 
         servertext = ""
         servertext1 = ""

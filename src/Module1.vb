@@ -333,16 +333,16 @@ Fehlermeldung:
                 session.Open(sessionOptions)
 
                 ' Upload files
-                Dim transferptions As New WinSCP.TransferOptions
+                Dim transferOptions As New WinSCP.TransferOptions
                 ' Binary mode sends the bytes unchanged, with no line ending conversion.
-                transferptions.TransferMode = WinSCP.TransferMode.Binary
+                transferOptions.TransferMode = WinSCP.TransferMode.Binary
 
                 Dim transferResult As WinSCP.TransferOperationResult
 
                 ' The remote path is rooted at "/", e.g. SFTPwebpfad "data" and webdatei
                 ' "grid.txt" give "/data/grid.txt"; False keeps the local file, which
                 ' DateiSofortLöschen handles below.
-                transferResult = session.PutFiles(heimpfad & "\" & webdatei, "/" & SFTPwebpfad & "/" & webdatei, False, transferptions)
+                transferResult = session.PutFiles(heimpfad & "\" & webdatei, "/" & SFTPwebpfad & "/" & webdatei, False, transferOptions)
 
                 ' Throw on any error
                 transferResult.Check()
@@ -385,13 +385,13 @@ Fehlermeldung:
                 session.Open(sessionOptions)
 
                 ' Upload files
-                Dim transferptions As New WinSCP.TransferOptions
-                transferptions.TransferMode = WinSCP.TransferMode.Binary
+                Dim transferOptions As New WinSCP.TransferOptions
+                transferOptions.TransferMode = WinSCP.TransferMode.Binary
 
                 Dim transferResult As WinSCP.TransferOperationResult
                 ' pdfdateiname is the full local path; on the server the file goes into the "pdf"
                 ' folder under SFTPwebpfad with only its bare name.
-                transferResult = session.PutFiles(pdfdateiname, "/" & SFTPwebpfad & "/pdf/" & pdfdateinameohnepfad, False, transferptions)
+                transferResult = session.PutFiles(pdfdateiname, "/" & SFTPwebpfad & "/pdf/" & pdfdateinameohnepfad, False, transferOptions)
 
                 ' Throw on any error
                 transferResult.Check()

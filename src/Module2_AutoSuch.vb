@@ -4,7 +4,7 @@ Module Module2_AutoSuch
     ''' Deletes the local copies of documents in heimpfad: the files whose extension is one of
     ''' those of Form24's upload filter (OpenFileDialog1.Filter in Form24.Button2).
     ''' </summary>
-    Public Sub RoutineStarten()
+    Public Sub LokaleDokumenteLöschen()
         Dim endung As String
 
         On Error Resume Next
