@@ -271,11 +271,11 @@ Public Class Form1
     End Sub
 
     Private Sub Label71_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label71.Click
-        On Error GoTo L0
+        On Error GoTo FehlerLinkÖffnen
         ' Kontaktseite aus dem Lizenztext (Form11)
         Process.Start("https://www.musterverlag.example/caldalix-web-client/kontakt.php")
         Exit Sub
-L0:
+FehlerLinkÖffnen:
         If optionenglisch = 0 Then
             MsgBox(ErrorToString(), MsgBoxStyle.Critical, "Folge Link")
         Else

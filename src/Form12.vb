@@ -95,18 +95,18 @@ Public Class Form12
     End Sub
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
-        On Error GoTo L0
+        On Error GoTo FehlerLinkÖffnen
 
         Dim link As Uri = Nothing
         ' Only absolute http or https addresses are opened; anything else raises error 5 and, like
-        ' a failure in Process.Start, ends in the message at L0.
+        ' a failure in Process.Start, ends in the message at FehlerLinkÖffnen.
         If Not Uri.TryCreate(TextBox2.Text, UriKind.Absolute, link) OrElse (link.Scheme <> Uri.UriSchemeHttp AndAlso link.Scheme <> Uri.UriSchemeHttps) Then
             Err.Raise(5)
         End If
 
         Process.Start(link.AbsoluteUri)
         Exit Sub
-L0:
+FehlerLinkÖffnen:
         If optionenglisch = 0 Then
             MsgBox(ErrorToString(), MsgBoxStyle.Critical, "Folge Link")
 

@@ -38,15 +38,15 @@ Public Class Form15
             GroupBox1.Enabled = False
         End If
 
-        Dim downloadAdresse_Hilfsvariable As String = downloadAdresse
+        Dim verzeichnisadresse As String = downloadAdresse
         ' Cuts webdatei plus one separator character off the end for the title. downloadAdresse
         ' must end in one separator followed by webdatei. If it is shorter than that, Left gets a
         ' negative length.
-        downloadAdresse_Hilfsvariable = Microsoft.VisualBasic.Left(downloadAdresse_Hilfsvariable, Len(downloadAdresse_Hilfsvariable) - Len(webdatei) - 1)
+        verzeichnisadresse = Microsoft.VisualBasic.Left(verzeichnisadresse, Len(verzeichnisadresse) - Len(webdatei) - 1)
         If optionenglisch = 0 Then
-            Me.Text = "CALDALIX-Web Konfiguration " & downloadAdresse_Hilfsvariable
+            Me.Text = "CALDALIX-Web Konfiguration " & verzeichnisadresse
         Else
-            Me.Text = "CALDALIX-Web Configuration " & downloadAdresse_Hilfsvariable
+            Me.Text = "CALDALIX-Web Configuration " & verzeichnisadresse
         End If
 
         If transfertyp = "SFTP" Then
@@ -353,10 +353,10 @@ Public Class Form15
         Me.Cursor = Cursors.WaitCursor
 
         ' MkDir fails when the folder already exists, and that error is skipped here. Every later
-        ' error jumps to L0, which shows it and resets the cursor.
+        ' error jumps to FehlerBackup, which shows it and resets the cursor.
         On Error Resume Next
         MkDir(heimpfad & "\backup")
-        On Error GoTo L0
+        On Error GoTo FehlerBackup
 
         For Each loDatei As String In My.Computer.FileSystem.GetFiles(heimpfad & "\backup", FileIO.SearchOption.SearchAllSubDirectories, "*.*")
             My.Computer.FileSystem.DeleteFile(loDatei)
@@ -373,7 +373,7 @@ Public Class Form15
         Me.Cursor = Cursors.Default
 
         Exit Sub
-L0:
+FehlerBackup:
         Me.Cursor = Cursors.Default
         If optionenglisch = 0 Then
             MsgBox(ErrorToString(), vbCritical, "Fehler")
@@ -387,7 +387,7 @@ L0:
     ''' backup file. Remote files are deleted before any upload is tried.
     ''' </summary>
     Private Sub ButtonEinspielenDrücken()
-        Dim a As String
+        Dim dateiname As String
         Dim i
 
         If mindestversionnummer = "" Then
@@ -459,7 +459,7 @@ L0:
             End Try
 
             ' Loop to save all backup file onto the web-Server
-            For Each annehmender_Dateiname As String In My.Computer.FileSystem.GetFiles(heimpfad & "\backup", FileIO.SearchOption.SearchAllSubDirectories, "*.*")
+            For Each backupdatei As String In My.Computer.FileSystem.GetFiles(heimpfad & "\backup", FileIO.SearchOption.SearchAllSubDirectories, "*.*")
 
                 ' Each file gets its own session. An error for one file is shown, and the restore
                 ' stops there.
@@ -487,16 +487,16 @@ L0:
                         ' Finds the last path separator. For "C:\h\backup\x.trm" (17 characters) i
                         ' ends at 12, and Right keeps the 5 characters "x.trm". Without a separator
                         ' i ends at 0 and the whole name is kept.
-                        For i = Len(annehmender_Dateiname) To 1 Step -1
-                            If Mid(annehmender_Dateiname, i, 1) = "\" Or Mid(annehmender_Dateiname, i, 1) = "/" Then Exit For
+                        For i = Len(backupdatei) To 1 Step -1
+                            If Mid(backupdatei, i, 1) = "\" Or Mid(backupdatei, i, 1) = "/" Then Exit For
                         Next i
-                        a = Microsoft.VisualBasic.Right(annehmender_Dateiname, Len(annehmender_Dateiname) - i)
+                        dateiname = Microsoft.VisualBasic.Right(backupdatei, Len(backupdatei) - i)
 
                         Dim transferResult As TransferOperationResult
                         ' Only the file name is used, so files from subfolders of the backup land
                         ' in the same remote folder. Files with the same name overwrite each other
                         ' there. False leaves the local backup files in place.
-                        transferResult = session.PutFiles(annehmender_Dateiname, "/" & SFTPwebpfad & "/" & a, False, transferOptions)
+                        transferResult = session.PutFiles(backupdatei, "/" & SFTPwebpfad & "/" & dateiname, False, transferOptions)
                         ' Throw on any error
                         transferResult.Check()
 
@@ -521,8 +521,8 @@ L0:
                     For i = Len(loDatei) To 1 Step -1
                         If Mid(loDatei, i, 1) = "\" Or Mid(loDatei, i, 1) = "/" Then Exit For
                     Next i
-                    a = Microsoft.VisualBasic.Right(loDatei, Len(loDatei) - i)
-                    My.Computer.Network.UploadFile(loDatei, FTPAdresse & "/" & FTPwebpfad & "/" & a, FTPUserName, FTPPassword)
+                    dateiname = Microsoft.VisualBasic.Right(loDatei, Len(loDatei) - i)
+                    My.Computer.Network.UploadFile(loDatei, FTPAdresse & "/" & FTPwebpfad & "/" & dateiname, FTPUserName, FTPPassword)
                 Next
             Catch ex As Exception
                 MsgBox(ErrorToString(), 16, "Fehler")
@@ -538,9 +538,9 @@ L0:
         ' Reset on every call, so an earlier failure does not stick.
         backupnonexistentflagge = 0
 
-        On Error GoTo L0
+        On Error GoTo KeinBackup
         ' The marker file's date and time stand for the date of the whole backup. If the file is
-        ' missing, the error jumps to L0.
+        ' missing, the error jumps to KeinBackup.
         backupdatum = FileSystem.FileDateTime(heimpfad & "\backup\" & "caldalix-web-00.trm").ToString("dd.MM.yyyy HH:mm:ss", Globalization.CultureInfo.InvariantCulture)
 
         If optionenglisch = 1 Then
@@ -605,7 +605,7 @@ L0:
         End If
 
         Exit Sub
-L0:
+KeinBackup:
         ' Reached only through the error jump from FileDateTime or the formatting above.
         backupnonexistentflagge = 1
     End Sub

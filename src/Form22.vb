@@ -178,8 +178,8 @@ Public Class Form22
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
 
-        Dim var1 As String
-        Dim var2 As String
+        Dim benutzer As String
+        Dim zeit As String
         Dim exportzeile As String = ""
 
         Clipboard.Clear()
@@ -187,10 +187,10 @@ Public Class Form22
         ' AllowUserToAddRows is False, so every row holds data. Each row becomes "name<Tab>time".
         ' For example, two rows give "a<Tab>10:00", a line break, then "b<Tab>10:05".
         For R As Integer = 0 To DataGridView1.Rows.Count - 1
-            var1 = DataGridView1.Item(0, R).Value
-            var2 = DataGridView1.Item(1, R).Value
+            benutzer = DataGridView1.Item(0, R).Value
+            zeit = DataGridView1.Item(1, R).Value
 
-            exportzeile = exportzeile & var1 & vbTab & var2 & vbNewLine
+            exportzeile = exportzeile & benutzer & vbTab & zeit & vbNewLine
         Next R
 
         ' Drops the final line break. On an empty grid the text stays "", and the clipboard is
@@ -208,17 +208,17 @@ Public Class Form22
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
 
-        Dim var1 As String
-        Dim var2 As String
+        Dim benutzer As String
+        Dim zeit As String
         Dim exportzeile As String = ""
 
         Clipboard.Clear()
 
         For R As Integer = 0 To DataGridView2.Rows.Count - 1
-            var1 = DataGridView2.Item(0, R).Value
-            var2 = DataGridView2.Item(1, R).Value
+            benutzer = DataGridView2.Item(0, R).Value
+            zeit = DataGridView2.Item(1, R).Value
 
-            exportzeile = exportzeile & var1 & vbTab & var2 & vbNewLine
+            exportzeile = exportzeile & benutzer & vbTab & zeit & vbNewLine
         Next R
 
         If Strings.Right(exportzeile, 2) = vbNewLine Then

@@ -94,9 +94,9 @@ Public Class Form24
 
         SetAttr(auslesedateiname, vbNormal)
 
-        Dim newwebdatei As String
+        Dim altewebdatei As String
 
-        newwebdatei = webdatei
+        altewebdatei = webdatei
 
         While InStr(UploadDateiname, Path.DirectorySeparatorChar)
 
@@ -111,14 +111,14 @@ Public Class Form24
 
             On Error Resume Next
             SetAttr(heimpfad + "\" + webdatei, vbNormal)
-            On Error GoTo L0
+            On Error GoTo FehlerDokumentSpeichern
             FileCopy(auslesedateiname, heimpfad + "\" + webdatei)
         End If
 
         PrüfenExistDokumentAufServer()
 
         If serverzugriffverweigernflagge = 1 Then
-            webdatei = newwebdatei
+            webdatei = altewebdatei
             If optionenglisch = 0 Then
                 MsgBox("Ein Dokument mit diesem Namen existiert bereits auf dem Server. Nur Administratoren dürfen dieses Dokument überschreiben.", vbCritical, "Dokument in CALDALIX-Web-Client Speichern")
             Else
@@ -134,7 +134,7 @@ Public Class Form24
 
         Me.Cursor = Cursors.Default
 
-        webdatei = newwebdatei
+        webdatei = altewebdatei
 
         CloudDateiZeitSpeichern()
 
@@ -147,8 +147,8 @@ Public Class Form24
 
         Exit Sub
 
-L0:
-        webdatei = newwebdatei
+FehlerDokumentSpeichern:
+        webdatei = altewebdatei
         Me.Cursor = Cursors.Default
         If optionenglisch = 0 Then
             Response = MsgBox("Der Dateitransfer ist fehlgeschlagen.", vbCritical, "Dokument in CALDALIX-Web-Client Speichern")
@@ -280,9 +280,9 @@ L0:
 
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
 
-        Dim newwebdatei As String
+        Dim altewebdatei As String
 
-        newwebdatei = webdatei
+        altewebdatei = webdatei
 
         DokumentDownloadenOhneÜberschreibenRückfrage()
 
@@ -296,7 +296,7 @@ L0:
         PrüfenExistDokumentAufServer()
 
         If serverzugriffverweigernflagge = 1 Then
-            webdatei = newwebdatei
+            webdatei = altewebdatei
             If optionenglisch = 0 Then
                 MsgBox("Ein Dokument mit diesem Namen existiert bereits auf dem Server. Nur Administratoren dürfen dieses Dokument überschreiben.", vbCritical, "Dokument in CALDALIX-Web-Client Speichern")
             Else
@@ -305,7 +305,7 @@ L0:
             Exit Sub
         End If
 
-        On Error GoTo L0
+        On Error GoTo FehlerDokumentUmbenennen
 
         Rename(heimpfad + "\" + dokumentname, heimpfad + "\" + webdatei)
 
@@ -323,15 +323,15 @@ L0:
 
         If transfertyp = "SFTP" Then CloudDateiZeitHochladenSFTP() Else CloudDateiZeitHochladenFTP()
 
-        webdatei = newwebdatei
+        webdatei = altewebdatei
         DokumenteAufServerAnzeigen()
 
-        webdatei = newwebdatei
+        webdatei = altewebdatei
 
         Exit Sub
 
-L0:
-        webdatei = newwebdatei
+FehlerDokumentUmbenennen:
+        webdatei = altewebdatei
         Me.Cursor = Cursors.Default
         If optionenglisch = 0 Then
             MsgBox(ErrorToString(), vbCritical, "FehlerDokumentUmbenennen")

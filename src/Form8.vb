@@ -74,11 +74,11 @@ Public Class Form8
 
     Private Sub Label1_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Label1.MouseMove
         If e.Button = Windows.Forms.MouseButtons.Left Then
-            Dim MaussPosScreen As Point = Me.PointToScreen(New Point(e.X, e.Y))
+            Dim MausPosScreen As Point = Me.PointToScreen(New Point(e.X, e.Y))
             ' Window start (100,100), grab at (300,200), pointer now (310,205) gives a new
             ' position of (110,105).
-            Me.Location = New Point(StartXY.X + MaussPosScreen.X - DragXY.X, _
-                                    StartXY.Y + MaussPosScreen.Y - DragXY.Y)
+            Me.Location = New Point(StartXY.X + MausPosScreen.X - DragXY.X, _
+                                    StartXY.Y + MausPosScreen.Y - DragXY.Y)
         End If
     End Sub
 
@@ -94,9 +94,9 @@ Public Class Form8
 
     Private Sub Form8_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
         If e.Button = Windows.Forms.MouseButtons.Left Then
-            Dim MaussPosScreen As Point = Me.PointToScreen(New Point(e.X, e.Y))
-            Me.Location = New Point(StartXY.X + MaussPosScreen.X - DragXY.X, _
-                                    StartXY.Y + MaussPosScreen.Y - DragXY.Y)
+            Dim MausPosScreen As Point = Me.PointToScreen(New Point(e.X, e.Y))
+            Me.Location = New Point(StartXY.X + MausPosScreen.X - DragXY.X, _
+                                    StartXY.Y + MausPosScreen.Y - DragXY.Y)
         End If
     End Sub
 

@@ -11,7 +11,7 @@ Partial Module Module1
 
     Public Sub LöscheBenutzerAusAbmeldeliste() 'löscht einen als arbeitsangemeldeter in der abmedllistenverwaltung sichtbaren benutzer
         'deklarationen
-        Dim i, j, abc, baa As Object
+        Dim i, j, anzahl, lnummer As Object
         Dim k As Integer
         Dim benutzerloeschen As String
 
@@ -25,33 +25,33 @@ Partial Module Module1
         benutzerloeschen = LöschBenutzer
 
         'löschen des benutzers
-        abc = anzahlabgemeldeterbenutzer
-        If abc = Nothing Then abc = 0
-        For i = 1 To abc
+        anzahl = anzahlabgemeldeterbenutzer
+        If anzahl = Nothing Then anzahl = 0
+        For i = 1 To anzahl
             ' The match ignores case and must equal the whole stored text, including the "
             ' (address)" suffix.
             If UCase(benutzerloeschen) = UCase(benutzername(i)) Then 'ist der zu löschende benutzer in der liste 
-                For j = i To abc - 1
+                For j = i To anzahl - 1
                     benutzername(j) = benutzername(j + 1) 'dann alle übrigen eins "runterschieben"
                     tmp(j) = tmp(j + 1)
                 Next j
-                ' After the inner loop, j equals abc, so the last occupied slot is cleared. For
-                ' example, with abc = 3 and a match at 1, slots 1 and 2 take 2 and 3, and slot 3
+                ' After the inner loop, j equals anzahl, so the last occupied slot is cleared. For
+                ' example, with anzahl = 3 and a match at 1, slots 1 and 2 take 2 and 3, and slot 3
                 ' is emptied.
                 benutzername(j) = "" 'den letzten leerräumen'
             End If
         Next i
 
         'anzahl der abgemeldeten benutzer aktualisieren
-        baa = abc
-        ' The count is rebuilt by subtracting the blank slots from abc.
-        For i = abc To 1 Step -1
-            If benutzername(i) = "" Then baa = baa - 1
+        lnummer = anzahl
+        ' The count is rebuilt by subtracting the blank slots from anzahl.
+        For i = anzahl To 1 Step -1
+            If benutzername(i) = "" Then lnummer = lnummer - 1
         Next i
-        abc = baa
+        anzahl = lnummer
 
         'liste der abgemeldeten mitarbeiter auf dme server aktualisieren
-        anzahlabgemeldeterbenutzer = abc
+        anzahlabgemeldeterbenutzer = anzahl
         On Error GoTo fehler
         forumnummer = -3
         VersionBestimmen()
@@ -62,7 +62,7 @@ Partial Module Module1
         aunkodiert = Date.Now
         MailFelderKodieren()
         Print(1, akodiert) : Print(1, vbCrLf)
-        For i = 1 To abc 'die liste Aktualisieren (nur gültige einträge mit benutzer namen)
+        For i = 1 To anzahl 'die liste Aktualisieren (nur gültige einträge mit benutzer namen)
             aunkodiert = benutzername(i)
             MailFelderKodieren()
             Print(1, akodiert) : Print(1, vbCrLf)

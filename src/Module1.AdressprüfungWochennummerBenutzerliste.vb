@@ -161,7 +161,7 @@ Partial Module Module1
         Dim differenz
         Dim intervall
 
-        Dim ossterflagge
+        Dim folgejahrflagge
         Dim wochennummerintern As String
         anfangszeitpunkt = (tageseit1950 + 6) Mod 7
         differenz = anfangszeitpunkt - 1
@@ -177,23 +177,23 @@ Partial Module Module1
         ' Int rounds toward minus infinity, so days before the first counted week give 0. For
         ' example, tageseit1jan = 0 with differenz = -4 gives Int(-4/7) + 1 = 0.
         intervall = Int((tageseit1jan + differenz) / 7) + 1
-        ossterflagge = 0
+        folgejahrflagge = 0
         ' Late in the year, a week 53 counts as week 1 of the next year when it is Monday on the
         ' 29th to 31st, Tuesday on the 30th or 31st, or Wednesday on the 31st.
         If intervall = 53 And tageseit1jan > 100 Then
             If (Left(wochentag, 2) = "Mo") And ((kalendertag = 29) Or (kalendertag = 30) Or (kalendertag = 31)) Then
-                ossterflagge = 1
+                folgejahrflagge = 1
             End If
             ' English day names match on their first two letters, German ones only as exactly "Di"
             ' or "Mi".
             If ((Left(wochentag, 2) = "Tu") Or (wochentag = "Di")) And ((kalendertag = 30) Or (kalendertag = 31)) Then
-                ossterflagge = 1
+                folgejahrflagge = 1
             End If
             If ((Left(wochentag, 2) = "We") Or (wochentag = "Mi")) And (kalendertag = 31) Then
-                ossterflagge = 1
+                folgejahrflagge = 1
             End If
         End If
-        If ossterflagge = 1 Then
+        If folgejahrflagge = 1 Then
             intervall = 1
         End If
         ' Week 0 early in the year belongs to the previous year: it becomes 53 when

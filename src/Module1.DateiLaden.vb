@@ -18,7 +18,7 @@ Partial Module Module1
         End If
         wiederholenzähler = 0
 
-L0:     wiederholenzähler = wiederholenzähler + 1
+NeuerVersuch: wiederholenzähler = wiederholenzähler + 1
         If gitterladenerzwingenflagge = Nothing Then gitterladenerzwingenflagge = 0
 
         keinedateiflagge = 0
@@ -116,10 +116,10 @@ L0:     wiederholenzähler = wiederholenzähler + 1
                 If InStr(zeigetext, "¤") <> 0 Then
                     If wiederholenzähler < 3 Then
                         FileClose()
-                        ' Jumps back to L0 to reopen and reparse the whole file. wiederholenzähler
-                        ' is only reset before L0, so a load gets at most three passes; after that
+                        ' Jumps back to NeuerVersuch to reopen and reparse the whole file. wiederholenzähler
+                        ' is only reset before NeuerVersuch, so a load gets at most three passes; after that
                         ' the message is shown and parsing goes on with the damaged text.
-                        GoTo L0
+                        GoTo NeuerVersuch
                     Else
                         If optionenglisch = 0 Then MsgBox("Es gibt Probleme beim Laden der Datei.", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "FehlerDateiLaden") Else MsgBox("There is an issue while loading the file.", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Error")
                     End If

@@ -557,13 +557,11 @@ FehlerLokaleServerKonfigurationLaden:
 
     Public Sub LokaleServerKonfigurationInterpretieren()
 
-        ' This local webdatei hides the module field, so the module's webdatei is not changed by
-        ' this routine.
-        Dim webdatei As String = ""
+        Dim servername As String = ""
         Dim domainadressereduziert As String = ""
 
         Dim position
-        Dim domainadressedrei As String
+        Dim domainadresseohneschema As String
 
         If LCase(Microsoft.VisualBasic.Left(domainadresse, Microsoft.VisualBasic.Len("http://"))) = "http://" Then
             domainadressereduziert = Microsoft.VisualBasic.Right(domainadresse, Microsoft.VisualBasic.Len(domainadresse) - Microsoft.VisualBasic.Len("http://"))
@@ -571,7 +569,7 @@ FehlerLokaleServerKonfigurationLaden:
         If LCase(Microsoft.VisualBasic.Left(domainadresse, Microsoft.VisualBasic.Len("https://"))) = "https://" Then
             domainadressereduziert = Microsoft.VisualBasic.Right(domainadresse, Microsoft.VisualBasic.Len(domainadresse) - Microsoft.VisualBasic.Len("https://"))
         End If
-        domainadressedrei = domainadressereduziert
+        domainadresseohneschema = domainadressereduziert
 
         position = InStr(domainadressereduziert, "/")
         If position <> 0 Then
@@ -591,11 +589,11 @@ FehlerLokaleServerKonfigurationLaden:
 
         SFTPUserName = domainbenutzername
         FTPUserName = domainbenutzername
-        webdatei = Microsoft.VisualBasic.Left(domainadressedrei, Microsoft.VisualBasic.Len(domainadressedrei) - Microsoft.VisualBasic.Len(FTPwebpfad))
-        If Microsoft.VisualBasic.Right(webdatei, 1) = "/" Then
-            webdatei = Microsoft.VisualBasic.Left(webdatei, Microsoft.VisualBasic.Len(webdatei) - 1)
+        servername = Microsoft.VisualBasic.Left(domainadresseohneschema, Microsoft.VisualBasic.Len(domainadresseohneschema) - Microsoft.VisualBasic.Len(FTPwebpfad))
+        If Microsoft.VisualBasic.Right(servername, 1) = "/" Then
+            servername = Microsoft.VisualBasic.Left(servername, Microsoft.VisualBasic.Len(servername) - 1)
         End If
-        FTPAdresse = "ftp://" & webdatei
+        FTPAdresse = "ftp://" & servername
 
     End Sub
 

@@ -18,12 +18,12 @@ Partial Module Module1
     Public Sub EintragSuchen()
 
         ' Rows are only ever appended below, and Rows.Count is used as the position in
-        ' zusamentext2, so the grid has to start empty.
+        ' zustandscodes, so the grid has to start empty.
         Form23.DataGridView1.Rows.Clear()
 
-        Dim dasintdatum, dasjahr, dasmonat, dasstring1jahr As String
+        Dim tauschnummer, tauschdatum, tauschtext, tauschzeit As String
 
-        Dim eingabe, tag, tagneu, vergleichtag As String
+        Dim eingabe, tag, monat, jahr As String
 
         Dim y, gesamtx, gesamty As Integer
 
@@ -32,19 +32,19 @@ Partial Module Module1
         y = 0
         gesamty = 0
 
-        Dim i, z1, wert2 As Object
+        Dim i, z1, positionnutzer As Object
 
-        Dim gesamt, daundda As String
+        Dim gesamt, vergleichstext As String
 
-        Dim minismall, minisstate As Object
+        Dim positionzeit, positiontab As Object
 
         ' Both strings are indexed by grid row, 1-based, and are prefilled with "-" so Mid$ can
         ' overwrite single positions.
-        Dim zusamentext2 As String = StrDup(1000, "-")
+        Dim zustandscodes As String = StrDup(1000, "-")
 
-        Dim neustring As String = StrDup(1000, "-")
+        Dim zustandscodekopie As String = StrDup(1000, "-")
 
-        ' Die vorhandene Einträge in neustring merken, um das Original in zusamentext2 zu verändern
+        ' Die vorhandene Einträge in zustandscodekopie merken, um das Original in zustandscodes zu verändern
 
 
         For gesamtx = 1 To spaltenmax
@@ -79,37 +79,37 @@ Partial Module Module1
 
                 End If
 
-                wert2 = InStr(gesamt, "¤")
+                positionnutzer = InStr(gesamt, "¤")
 
 
-                If wert2 <> 0 Then
+                If positionnutzer <> 0 Then
 
                     ' zeigebenutzer and zeigeeintragzeit are only assigned when their separator is
                     ' found. Otherwise they keep the value from the previously parsed cell.
-                    zeigebenutzer = Left(gesamt, wert2 - 1)
-                    gesamt = Right(gesamt, Len(gesamt) - wert2)
+                    zeigebenutzer = Left(gesamt, positionnutzer - 1)
+                    gesamt = Right(gesamt, Len(gesamt) - positionnutzer)
 
 
                 End If
 
 
-                minismall = InStr(gesamt, "¤")
+                positionzeit = InStr(gesamt, "¤")
 
-                If minismall <> 0 Then
+                If positionzeit <> 0 Then
 
-                    zeigeeintragzeit = Left(gesamt, minismall - 1)
-                    gesamt = Right(gesamt, (Len(gesamt) - minismall))
+                    zeigeeintragzeit = Left(gesamt, positionzeit - 1)
+                    gesamt = Right(gesamt, (Len(gesamt) - positionzeit))
 
                 End If
 
-                minisstate = InStr(gesamt, Chr(9))
+                positiontab = InStr(gesamt, Chr(9))
 
 
-                If minisstate <> 0 Then
+                If positiontab <> 0 Then
 
                     ' The text ends at the first tab. Without a tab, the whole remainder is the
                     ' text.
-                    zeigetext = Left(gesamt, (minisstate - 1))
+                    zeigetext = Left(gesamt, (positiontab - 1))
                 Else
                     zeigetext = gesamt
 
@@ -134,27 +134,27 @@ Partial Module Module1
 
                     ' Str puts a leading space before non-negative numbers. The next two lines
                     ' strip it so dates read "5.3." rather than " 5. 3.".
-                    tag = Str(gesamty) : tagneu = Str(gesamtx)
+                    tag = Str(gesamty) : monat = Str(gesamtx)
                     If Left(tag, 1) = " " Then tag = Right(tag, Len(tag) - 1)
-                    If Left(tagneu, 1) = " " Then tagneu = Right(tagneu, Len(tagneu) - 1)
+                    If Left(monat, 1) = " " Then monat = Right(monat, Len(monat) - 1)
                     ' With more than 13 rows, rows are taken as days and columns as months of the
                     ' year in forumname, so each hit gets a weekday and a full date. Otherwise
                     ' only day and month are shown, e.g. "5.3." or "3/5".
                     If zeilenmax > 13 Then  'Wochentagbestimmung
 
-                        kalenderjahr = Val(forumname) : kalendermonat = Val(tagneu) : kalendertag = Val(tag)
+                        kalenderjahr = Val(forumname) : kalendermonat = Val(monat) : kalendertag = Val(tag)
                         Wochentagbestimmung()
 
-                        vergleichtag = Str(kalenderjahr)
-                        If Left(vergleichtag, 1) = " " Then vergleichtag = Right(vergleichtag, Len(vergleichtag) - 1)
+                        jahr = Str(kalenderjahr)
+                        If Left(jahr, 1) = " " Then jahr = Right(jahr, Len(jahr) - 1)
 
                         If optionenglisch = 0 Then
                             ' German rows show "weekday, d.m.yyyy" and English rows "weekday,
                             ' m/d/yyyy". For row 5, column 3 in 2021 that is "5.3.2021" and
                             ' "3/5/2021".
-                            Form23.DataGridView1.Rows.Add(Str(y), wochentag & ", " & tag & "." & tagneu & "." & vergleichtag, zeigetext, zeigeeintragzeit, zeigebenutzer)
+                            Form23.DataGridView1.Rows.Add(Str(y), wochentag & ", " & tag & "." & monat & "." & jahr, zeigetext, zeigeeintragzeit, zeigebenutzer)
                         Else
-                            Form23.DataGridView1.Rows.Add(Str(y), wochentagenglisch & ", " & tagneu & "/" & tag & "/" & vergleichtag, zeigetext, zeigeeintragzeit, zeigebenutzer)
+                            Form23.DataGridView1.Rows.Add(Str(y), wochentagenglisch & ", " & monat & "/" & tag & "/" & jahr, zeigetext, zeigeeintragzeit, zeigebenutzer)
                         End If
 
                         ' _____________________________ Zustand des Bildes älterer oder aktueller Zustand
@@ -184,16 +184,16 @@ Partial Module Module1
                         If zeigebild = "D" Then Form23.DataGridView1.Rows(zeile - 1).Cells(spalte - 1).Image = Form1.PictureBox41.Image
                         If zeigebild = "E" Then Form23.DataGridView1.Rows(zeile - 1).Cells(spalte - 1).Image = Form1.PictureBox44.Image
 
-                        ' Character n of zusamentext2 holds the state code of grid row n - 1,
+                        ' Character n of zustandscodes holds the state code of grid row n - 1,
                         ' which the sort below needs to redraw icons. The 1000-character buffer
                         ' has room for 1000 result rows.
-                        Mid$(zusamentext2, Form23.DataGridView1.Rows.Count, 1) = zeigebild
+                        Mid$(zustandscodes, Form23.DataGridView1.Rows.Count, 1) = zeigebild
 
                     Else
                         If optionenglisch = 0 Then
-                            Form23.DataGridView1.Rows.Add(Str(y), (tag & "." & tagneu & "."), zeigetext, zeigeeintragzeit, zeigebenutzer)
+                            Form23.DataGridView1.Rows.Add(Str(y), (tag & "." & monat & "."), zeigetext, zeigeeintragzeit, zeigebenutzer)
                         Else
-                            Form23.DataGridView1.Rows.Add(Str(y), (tagneu & "/" & tag), zeigetext, zeigeeintragzeit, zeigebenutzer)
+                            Form23.DataGridView1.Rows.Add(Str(y), (monat & "/" & tag), zeigetext, zeigeeintragzeit, zeigebenutzer)
                         End If
 
 
@@ -221,7 +221,7 @@ Partial Module Module1
                         If zeigebild = "D" Then Form23.DataGridView1.Rows(zeile - 1).Cells(spalte - 1).Image = Form1.PictureBox41.Image
                         If zeigebild = "E" Then Form23.DataGridView1.Rows(zeile - 1).Cells(spalte - 1).Image = Form1.PictureBox44.Image
 
-                        Mid$(zusamentext2, Form23.DataGridView1.Rows.Count, 1) = zeigebild
+                        Mid$(zustandscodes, Form23.DataGridView1.Rows.Count, 1) = zeigebild
 
                     End If
 
@@ -255,25 +255,25 @@ Partial Module Module1
                 For z1 = gesamty To i - 1
 
                     gesamt = Form23.DataGridView1(3, gesamty).Value
-                    daundda = Form23.DataGridView1(3, z1).Value
+                    vergleichstext = Form23.DataGridView1(3, z1).Value
 
                     ' Rewrites "dd.mm.yyyy hh:mm:ss" as "yyyy.mm.dd hh:mm:ss" so a plain string
                     ' comparison orders by time. For example, "05.03.2021 14:07:09" becomes
                     ' "2021.03.05 14:07:09". This depends on column 3 still holding the German
                     ' layout, so the sort has to run before the English reformatting further down.
                     gesamt = (Mid(gesamt, 7, 4) & "." & Mid(gesamt, 4, 2) & "." & Left(gesamt, 2) & " " & Right(gesamt, 8))
-                    daundda = (Mid(daundda, 7, 4) & "." & Mid(daundda, 4, 2) & "." & Left(daundda, 2) & " " & Right(daundda, 8))
+                    vergleichstext = (Mid(vergleichstext, 7, 4) & "." & Mid(vergleichstext, 4, 2) & "." & Left(vergleichstext, 2) & " " & Right(vergleichstext, 8))
 
                     ' A swap happens whenever the earlier row is older, which puts the newest
                     ' entry first. z1 starts at gesamty, so a row is also compared with itself,
                     ' which never swaps.
-                    If gesamt < daundda Then
-                        dasintdatum = Form23.DataGridView1(0, gesamty).Value : dasjahr = Form23.DataGridView1(1, gesamty).Value
-                        dasmonat = Form23.DataGridView1(2, gesamty).Value : dasstring1jahr = Form23.DataGridView1(3, gesamty).Value : eingabe = Form23.DataGridView1(4, gesamty).Value
+                    If gesamt < vergleichstext Then
+                        tauschnummer = Form23.DataGridView1(0, gesamty).Value : tauschdatum = Form23.DataGridView1(1, gesamty).Value
+                        tauschtext = Form23.DataGridView1(2, gesamty).Value : tauschzeit = Form23.DataGridView1(3, gesamty).Value : eingabe = Form23.DataGridView1(4, gesamty).Value
 
-                        ' neustring is the temporary slot for the state character of row gesamty.
+                        ' zustandscodekopie is the temporary slot for the state character of row gesamty.
                         ' That character is overwritten below and then written back into row z1.
-                        Mid$(neustring, gesamty + 1, 1) = Mid(zusamentext2, gesamty + 1, 1)
+                        Mid$(zustandscodekopie, gesamty + 1, 1) = Mid(zustandscodes, gesamty + 1, 1)
 
 
                         ' Column 0 moves with the rest of the row. After sorting, the running
@@ -285,10 +285,10 @@ Partial Module Module1
                         Form23.DataGridView1(4, gesamty).Value = Form23.DataGridView1(4, z1).Value
 
                         ' Icons do not travel with the copied cell values. The state characters in
-                        ' zusamentext2 are swapped alongside the values, and both rows get their
+                        ' zustandscodes are swapped alongside the values, and both rows get their
                         ' icon set again from them.
-                        Mid$(zusamentext2, gesamty + 1, 1) = Mid(zusamentext2, z1 + 1, 1)
-                        zeigebild = Mid(zusamentext2, gesamty + 1, 1)
+                        Mid$(zustandscodes, gesamty + 1, 1) = Mid(zustandscodes, z1 + 1, 1)
+                        zeigebild = Mid(zustandscodes, gesamty + 1, 1)
 
                         ' _____________________________ Zustand des Bildes älterer oder aktueller Zustand
 
@@ -314,14 +314,14 @@ Partial Module Module1
                         If zeigebild = "D" Then Form23.DataGridView1.Rows(zeile - 1).Cells(spalte - 1).Image = Form1.PictureBox41.Image
                         If zeigebild = "E" Then Form23.DataGridView1.Rows(zeile - 1).Cells(spalte - 1).Image = Form1.PictureBox44.Image
 
-                        Form23.DataGridView1(0, z1).Value = dasintdatum : Form23.DataGridView1(1, z1).Value = dasjahr
-                        Form23.DataGridView1(2, z1).Value = dasmonat : Form23.DataGridView1(3, z1).Value = dasstring1jahr
+                        Form23.DataGridView1(0, z1).Value = tauschnummer : Form23.DataGridView1(1, z1).Value = tauschdatum
+                        Form23.DataGridView1(2, z1).Value = tauschtext : Form23.DataGridView1(3, z1).Value = tauschzeit
                         Form23.DataGridView1(4, z1).Value = eingabe
 
 
-                        Mid$(zusamentext2, z1 + 1, 1) = Mid(neustring, gesamty + 1, 1)
+                        Mid$(zustandscodes, z1 + 1, 1) = Mid(zustandscodekopie, gesamty + 1, 1)
 
-                        zeigebild = Mid(zusamentext2, z1 + 1, 1)
+                        zeigebild = Mid(zustandscodes, z1 + 1, 1)
 
                         spalte = 3
                         zeile = z1 + 1

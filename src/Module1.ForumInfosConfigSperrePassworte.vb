@@ -32,9 +32,9 @@ Partial Module Module1
         FileOpen(1, heimpfad + "\caldalix-web-ct.trm", OpenMode.Output)
         Print(1, "CALDALIX-WebFile")
         Print(1, vbCrLf)
-        Dim dummyzeit As String = Date.Now
-        clouddateizeit = dummyzeit
-        aunkodiert = dummyzeit
+        Dim zeit As String = Date.Now
+        clouddateizeit = zeit
+        aunkodiert = zeit
         ' The encoder works through globals: set aunkodiert, call it, then read akodiert. Nothing
         ' may run in between that uses the same pair.
         MailFelderKodieren()

@@ -247,7 +247,7 @@ Form27Label:
     Public Sub DownloadStringForumInfos(address As String)
         keineverbindungzumserverflagge = 0
         servertext = ""
-        On Error GoTo Form27Label
+        On Error GoTo Fehler
         With New System.Net.WebClient
             If transfertyp = "SFTP" Then
                 .Credentials = New System.Net.NetworkCredential(SFTPverzeichnisbenutzer, SFTPverzeichnispasswort)
@@ -258,14 +258,14 @@ Form27Label:
             servertext = str
         End With
         Return
-Form27Label:
+Fehler:
         keineverbindungzumserverflagge = 1
     End Sub
 
     Public Sub DownloadStringIPAdressen(address As String)
         keineverbindungzumserverflagge = 0
         servertext = ""
-        On Error GoTo Form27Label
+        On Error GoTo Fehler
         With New System.Net.WebClient
             If transfertyp = "SFTP" Then
                 .Credentials = New System.Net.NetworkCredential(SFTPverzeichnisbenutzer, SFTPverzeichnispasswort)
@@ -276,7 +276,7 @@ Form27Label:
             servertext = str
         End With
         Return
-Form27Label:
+Fehler:
         keineverbindungzumserverflagge = 1
     End Sub
 
@@ -284,7 +284,7 @@ Form27Label:
     Public Sub DownloadStringForumDateiZeit(address As String)
         keineverbindungzumserverflagge = 0
         servertext = ""
-        On Error GoTo Form27Label
+        On Error GoTo Fehler
         With New System.Net.WebClient
             If transfertyp = "SFTP" Then
                 .Credentials = New System.Net.NetworkCredential(SFTPverzeichnisbenutzer, SFTPverzeichnispasswort)
@@ -295,7 +295,7 @@ Form27Label:
             servertext = str
         End With
         Return
-Form27Label:
+Fehler:
         keineverbindungzumserverflagge = 1
     End Sub
     Public Sub SFTPKonfigurationSpeichern()

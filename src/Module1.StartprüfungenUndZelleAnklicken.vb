@@ -156,24 +156,23 @@ On Error Resume Next
             Form1.Label2.Text = forumname
             Exit Sub
         Else
-            Dim minuten As String
-            Dim stunden As String
-            ' In the calendar, columns are months, rows are days and forumname holds the year;
-            ' minuten holds the day and stunden the month.
+            Dim tag As String
+            Dim monat As String
+            ' In the calendar, columns are months, rows are days and forumname holds the year.
             If forumnummer > 12 And zelleX > 0 And kalenderflagge = 1 Then
-                minuten = Str(zelleY)
-                If Left(minuten, 1) = " " Then minuten = Right(minuten, Len(minuten) - 1)
-                stunden = Str(zelleX)
-                If Left(stunden, 1) = " " Then stunden = Right(stunden, Len(stunden) - 1)
+                tag = Str(zelleY)
+                If Left(tag, 1) = " " Then tag = Right(tag, Len(tag) - 1)
+                monat = Str(zelleX)
+                If Left(monat, 1) = " " Then monat = Right(monat, Len(monat) - 1)
                 kalendertag = zelleY
                 kalendermonat = zelleX
                 kalenderjahr = Val(forumname)
                 Call Wochentagbestimmung()
                 Call WochennummerBestimmen()
                 If optionenglisch = 0 Then
-                    Form1.Label2.Text = wochentag & ", " & minuten & "." & stunden & "." & forumname & ", KW " & wochennummer
+                    Form1.Label2.Text = wochentag & ", " & tag & "." & monat & "." & forumname & ", KW " & wochennummer
                 Else
-                    Form1.Label2.Text = wochentagenglisch & ", " & stunden & "/" & minuten & "/" & forumname & ", CW " & wochennummer
+                    Form1.Label2.Text = wochentagenglisch & ", " & monat & "/" & tag & "/" & forumname & ", CW " & wochennummer
                 End If
                 ' Cells for dates that do not exist, such as Feb 29 outside a leap year or Apr 31,
                 ' show only the year.
@@ -196,8 +195,8 @@ On Error Resume Next
     Public Sub PrüfenAufFrühereProgrammInstanz()
         previousinstanceflagge = 0
         If PrevInstance() Then
-            Dim gup As New Module1.GetUserInformation
-            Dim prevIsAdmin As Boolean = gup.IsAdministrator
+            Dim benutzerinformation As New Module1.GetUserInformation
+            Dim prevIsAdmin As Boolean = benutzerinformation.IsAdministrator
             ' Both branches end the program; with administrator rights the user is asked to
             ' restart.
             If prevIsAdmin = False Then

@@ -224,7 +224,7 @@ Partial Module Module1
             zeigetext = ""
             ' Without any "¤" the expected text is empty, so the later check expects an empty
             ' cell.
-            GoTo weiter999444
+            GoTo weiter
         End If
 
         Dim intextbenutzer = InStr(intext, "¤")
@@ -245,7 +245,7 @@ Partial Module Module1
         Else
             zeigetext = intext
         End If
-weiter999444:
+weiter:
         intext = zeigetext
         eintrageinzelkopie = eintrageinzelkopie2
         DateiSpeichern()
