@@ -161,20 +161,19 @@ Public Class Form15
         ' all use it as the sign that a configuration exists.
         If mindestversionnummer = "" Then
             If optionenglisch = 0 Then
-                MsgBox("Bitte speichern Sie zuerst die Serverkonfiguration ab, bevor Sie die Foren initialisieren.", 48, "Initialisieren")
+                MsgBox("Bitte speichern Sie zuerst die Serverkonfiguration ab, bevor Sie die Foren initialisieren.", MsgBoxStyle.Exclamation, "Initialisieren")
             Else
-                MsgBox("Please save the configuration of the server prior to initializing.", 48, "Initialization")
+                MsgBox("Please save the configuration of the server prior to initializing.", MsgBoxStyle.Exclamation, "Initialization")
             End If
             Exit Sub
         End If
 
-        ' 36 is Yes/No with the question icon, and 6 is the Yes answer.
         If optionenglisch = 0 Then
-            Response = MsgBox("Sollen alle Foren initialisiert werden?" & vbNewLine & vbNewLine & "Sicherheitshinweis: Beim Initialisieren werden alle Inhalte der Foren gelöscht.", 36, "Foren Initialisieren")
+            Response = MsgBox("Sollen alle Foren initialisiert werden?" & vbNewLine & vbNewLine & "Sicherheitshinweis: Beim Initialisieren werden alle Inhalte der Foren gelöscht.", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Foren Initialisieren")
         Else
-            Response = MsgBox("Should all forum be initialized?" & vbNewLine & vbNewLine & "Notice: Initialization formats and clears all forums.", 36, "Initialize Forums")
+            Response = MsgBox("Should all forum be initialized?" & vbNewLine & vbNewLine & "Notice: Initialization formats and clears all forums.", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Initialize Forums")
         End If
-        If Response = 6 Then
+        If Response = MsgBoxResult.Yes Then
             'Yes
             AlleForenInitialisieren()
         End If
@@ -192,19 +191,19 @@ Public Class Form15
 
         If mindestversionnummer = "" Then
             If optionenglisch = 0 Then
-                MsgBox("Bitte speichern Sie zuerst die Serverkonfiguration ab, bevor Sie die Foren initialisieren.", 48, "Initialisieren")
+                MsgBox("Bitte speichern Sie zuerst die Serverkonfiguration ab, bevor Sie die Foren initialisieren.", MsgBoxStyle.Exclamation, "Initialisieren")
             Else
-                MsgBox("Please save the configuration of the server prior to initializing.", 48, "Initialization")
+                MsgBox("Please save the configuration of the server prior to initializing.", MsgBoxStyle.Exclamation, "Initialization")
             End If
             Exit Sub
         End If
 
         If optionenglisch = 0 Then
-            Response = MsgBox("Sollen alle Foren initialisiert werden?" & vbNewLine & vbNewLine & "Sicherheitshinweis: Beim Initialisieren werden alle Inhalte der Foren gelöscht.", 36, "Foren Initialisieren")
+            Response = MsgBox("Sollen alle Foren initialisiert werden?" & vbNewLine & vbNewLine & "Sicherheitshinweis: Beim Initialisieren werden alle Inhalte der Foren gelöscht.", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Foren Initialisieren")
         Else
-            Response = MsgBox("Should all forum be initialized?" & vbNewLine & vbNewLine & "Notice: Initialization formats and clears all forums.", 36, "Initialize Forums")
+            Response = MsgBox("Should all forum be initialized?" & vbNewLine & vbNewLine & "Notice: Initialization formats and clears all forums.", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Initialize Forums")
         End If
-        If Response = 6 Then
+        If Response = MsgBoxResult.Yes Then
             'Yes
             AlleForenInitialisieren()
         End If
@@ -220,9 +219,9 @@ Public Class Form15
     Private Sub Button7_Click(sender As Object, e As EventArgs) Handles Button7.Click
         If mindestversionnummer = "" Then
             If optionenglisch = 0 Then
-                MsgBox("Bitte speichern Sie zuerst die Serverkonfiguration ab, bevor Sie die CALDALIX-Web-Liste anlegen.", 48, "Serverzugriff")
+                MsgBox("Bitte speichern Sie zuerst die Serverkonfiguration ab, bevor Sie die CALDALIX-Web-Liste anlegen.", MsgBoxStyle.Exclamation, "Serverzugriff")
             Else
-                MsgBox("Please save the configuration of the server prior to creating a list of CALDALIX-Web addresses.", 48, "Server Access")
+                MsgBox("Please save the configuration of the server prior to creating a list of CALDALIX-Web addresses.", MsgBoxStyle.Exclamation, "Server Access")
             End If
             Exit Sub
         End If
@@ -232,9 +231,9 @@ Public Class Form15
     Private Sub Button8_Click(sender As Object, e As EventArgs) Handles Button8.Click
         If mindestversionnummer = "" Then
             If optionenglisch = 0 Then
-                MsgBox("Bitte speichern Sie zuerst die Serverkonfiguration ab, bevor Sie die CALDALIX-Web-Liste anlegen.", 48, "Serverzugriff")
+                MsgBox("Bitte speichern Sie zuerst die Serverkonfiguration ab, bevor Sie die CALDALIX-Web-Liste anlegen.", MsgBoxStyle.Exclamation, "Serverzugriff")
             Else
-                MsgBox("Please save the configuration of the server prior to creating a list of CALDALIX-Web addresses.", 48, "Server Access")
+                MsgBox("Please save the configuration of the server prior to creating a list of CALDALIX-Web addresses.", MsgBoxStyle.Exclamation, "Server Access")
             End If
             Exit Sub
         End If
@@ -286,9 +285,9 @@ Public Class Form15
             SFTPKonfigurationSpeichern()
 
             If optionenglisch = 0 Then
-                MsgBox("Mindestanforderung an die CALDALIX-Web-Arbeitsplätze:" & vbNewLine & "Version " & mindestversionnummer, 64, "Mindestanforderung")
+                MsgBox("Mindestanforderung an die CALDALIX-Web-Arbeitsplätze:" & vbNewLine & "Version " & mindestversionnummer, MsgBoxStyle.Information, "Mindestanforderung")
             Else
-                MsgBox("Minimum requirements for the CALDALIX-Web-Clients:" & vbNewLine & "Release " & mindestversionnummer, 64, "Minimum Requirements")
+                MsgBox("Minimum requirements for the CALDALIX-Web-Clients:" & vbNewLine & "Release " & mindestversionnummer, MsgBoxStyle.Information, "Minimum Requirements")
             End If
 
             Me.Close()
@@ -314,9 +313,9 @@ Public Class Form15
             FTPKonfigurationSpeichern()
 
             If optionenglisch = 0 Then
-                MsgBox("Mindestanforderung an die CALDALIX-Web-Arbeitsplätze:" & vbNewLine & "Version " & mindestversionnummer, 64, "Mindestanforderung")
+                MsgBox("Mindestanforderung an die CALDALIX-Web-Arbeitsplätze:" & vbNewLine & "Version " & mindestversionnummer, MsgBoxStyle.Information, "Mindestanforderung")
             Else
-                MsgBox("Minimum requirements for the CALDALIX-Web-Clients:" & vbNewLine & "Release " & mindestversionnummer, 64, "Minimum Requirements")
+                MsgBox("Minimum requirements for the CALDALIX-Web-Clients:" & vbNewLine & "Release " & mindestversionnummer, MsgBoxStyle.Information, "Minimum Requirements")
             End If
 
             Me.Close()
@@ -343,9 +342,9 @@ Public Class Form15
     Private Sub ButtonBackupDrücken()
         If mindestversionnummer = "" Then
             If optionenglisch = 0 Then
-                MsgBox("Bitte speichern Sie zuerst die Serverkonfiguration ab, bevor Sie ein Backup anlegen.", 48, "Backup")
+                MsgBox("Bitte speichern Sie zuerst die Serverkonfiguration ab, bevor Sie ein Backup anlegen.", MsgBoxStyle.Exclamation, "Backup")
             Else
-                MsgBox("Please save the configuration of the server prior to backup all forums.", 48, "Backup")
+                MsgBox("Please save the configuration of the server prior to backup all forums.", MsgBoxStyle.Exclamation, "Backup")
             End If
             Exit Sub
         End If
@@ -392,9 +391,9 @@ FehlerBackup:
 
         If mindestversionnummer = "" Then
             If optionenglisch = 0 Then
-                MsgBox("Bitte speichern Sie zuerst die Serverkonfiguration ab, bevor Sie ein Backup einspielen.", 48, "Backup Einspielen")
+                MsgBox("Bitte speichern Sie zuerst die Serverkonfiguration ab, bevor Sie ein Backup einspielen.", MsgBoxStyle.Exclamation, "Backup Einspielen")
             Else
-                MsgBox("Please save the configuration of the server prior to restoring all forums from a backup.", 48, "Restore from Backup")
+                MsgBox("Please save the configuration of the server prior to restoring all forums from a backup.", MsgBoxStyle.Exclamation, "Restore from Backup")
             End If
             Exit Sub
         End If
@@ -403,20 +402,18 @@ FehlerBackup:
         ' read.
         If backupnonexistentflagge = 1 Then
             If optionenglisch = 0 Then
-                MsgBox("Es wurde noch kein Backup angelegt, das eingespielt werden könnte.", 16, "Backup Einspielen")
+                MsgBox("Es wurde noch kein Backup angelegt, das eingespielt werden könnte.", MsgBoxStyle.Critical, "Backup Einspielen")
             Else
-                MsgBox("There is no backup for restoring all forums.", 16, "Restore from Backup")
+                MsgBox("There is no backup for restoring all forums.", MsgBoxStyle.Critical, "Restore from Backup")
             End If
             Exit Sub
         End If
         If optionenglisch = 0 Then
-            ' 36 + 256 is Yes/No with the question icon and No as the default button. A Yes/No box
-            ' returns only 6 or 7.
-            Response = MsgBox("Soll das Backup aller Foren vom " & backupdatum & " eingespielt werden?" & vbNewLine & vbNewLine & "Sicherheitshinweis: Dieser Vorgang ist nicht umkehrbar.", 36 + 256, "Backup Einspielen")
+            Response = MsgBox("Soll das Backup aller Foren vom " & backupdatum & " eingespielt werden?" & vbNewLine & vbNewLine & "Sicherheitshinweis: Dieser Vorgang ist nicht umkehrbar.", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "Backup Einspielen")
         Else
-            Response = MsgBox("Should all forums be restored from the back-up from " & backupdatum & "?" & vbNewLine & vbNewLine & "Notice: This process is irreversible.", 36 + 256, "Restore from Back-up")
+            Response = MsgBox("Should all forums be restored from the back-up from " & backupdatum & "?" & vbNewLine & vbNewLine & "Notice: This process is irreversible.", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "Restore from Back-up")
         End If
-        If Response = 7 Then 'No
+        If Response = MsgBoxResult.No Then
             Exit Sub
         End If
 
@@ -455,7 +452,7 @@ FehlerBackup:
             Catch ex As Exception
                 ' A failure while listing or deleting is shown, and then the uploads below still
                 ' run.
-                MsgBox(ErrorToString(), 16, "Fehler")
+                MsgBox(ErrorToString(), MsgBoxStyle.Critical, "Fehler")
             End Try
 
             ' Loop to save all backup file onto the web-Server
@@ -500,14 +497,10 @@ FehlerBackup:
                         ' Throw on any error
                         transferResult.Check()
 
-                        'Display results
-                        For Each transfer As Object In transferResult.Transfers
-                        Next
-
                     End Using
 
                 Catch ex As Exception
-                    MsgBox(ErrorToString(), 16, "Fehler")
+                    MsgBox(ErrorToString(), MsgBoxStyle.Critical, "Fehler")
                     Exit For
                 End Try
 
@@ -525,7 +518,7 @@ FehlerBackup:
                     My.Computer.Network.UploadFile(loDatei, FTPAdresse & "/" & FTPwebpfad & "/" & dateiname, FTPUserName, FTPPassword)
                 Next
             Catch ex As Exception
-                MsgBox(ErrorToString(), 16, "Fehler")
+                MsgBox(ErrorToString(), MsgBoxStyle.Critical, "Fehler")
             End Try
         End If
 

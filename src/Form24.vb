@@ -229,7 +229,6 @@ FehlerDokumentSpeichern:
 
         serverzugriffverweigernflagge = 0
 
-        dateizahl = 0
         dateizahl = DataGridView1.Rows.Count
         For n = 0 To dateizahl - 1
             If webdatei = DataGridView1(0, n).Value And benutzertyp <> "admin" Then serverzugriffverweigernflagge = 1

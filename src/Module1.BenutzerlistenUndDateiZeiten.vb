@@ -327,8 +327,6 @@ weiter:
                 ' Check throws if any transfer failed. The Catch reports that and any connection or
                 ' host-key error.
                 transferResult.Check()
-                For Each transfer In transferResult.Transfers
-                Next
             End Using
         Catch ex As Exception
             If optionenglisch = 0 Then
@@ -358,8 +356,6 @@ weiter:
                 Dim transferResult As WinSCP.TransferOperationResult
                 transferResult = session.PutFiles(heimpfad & "\caldalix-web-ct.trm", "/" & SFTPwebpfad & "/caldalix-web-ct.trm", False, transferOptions)
                 transferResult.Check()
-                For Each transfer In transferResult.Transfers
-                Next
             End Using
         Catch ex As Exception
             If optionenglisch = 0 Then

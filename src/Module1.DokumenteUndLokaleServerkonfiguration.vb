@@ -340,7 +340,6 @@ Fehler:
         ' Only the values in column 0 are swapped. With zero or one row the loops do not run.
         If cloudaufsteigendsortierenflagge = 0 Then
 
-            i = 0
             i = Form24.DataGridView1.Rows.Count
 
             For j = 0 To i - 2
@@ -355,7 +354,6 @@ Fehler:
                 Next
             Next
         Else
-            i1 = 0
             i1 = Form24.DataGridView1.Rows.Count
 
             For j1 = 0 To i1 - 2

@@ -119,9 +119,9 @@ Partial Module Module1
                 ' user is warned, but the entry is still searched and listed.
                 If InStr(zeigetext, "¤") <> 0 Then
                     If optionenglisch = 0 Then
-                        MsgBox("Es gibt Probleme beim Laden der Datei.", 16, "FehlerDateiLaden")
+                        MsgBox("Es gibt Probleme beim Laden der Datei.", MsgBoxStyle.Critical, "FehlerDateiLaden")
                     Else
-                        MsgBox("There is an issue while loading the file.", 16, "Error")
+                        MsgBox("There is an issue while loading the file.", MsgBoxStyle.Critical, "Error")
                     End If
                 End If
 
@@ -234,10 +234,9 @@ Partial Module Module1
         ' The grid has already been cleared, so with no hit the dialog is not shown at all.
         If y = 0 Then
             If optionenglisch = 0 Then
-                ' 48 is the MsgBox exclamation icon, and 16 above is the critical-error icon.
-                MsgBox("Es wurde kein passender Eintrag gefunden.", 48, "Eintrag | Suchen")
+                MsgBox("Es wurde kein passender Eintrag gefunden.", MsgBoxStyle.Exclamation, "Eintrag | Suchen")
             Else
-                MsgBox("No matches were found.", 48, "Entry | Search")
+                MsgBox("No matches were found.", MsgBoxStyle.Exclamation, "Entry | Search")
             End If
             Exit Sub
         End If

@@ -128,49 +128,49 @@ Partial Module Module1
 
             ' An icon code not listed below leaves the cell image unchanged.
             If zeigebildeintragen = "0" Then
-                Form1.DataGridView1.Rows(zelleY - 0).Cells.Item(zelleX - 0).Image = Form1.PictureBox1.Image
+                Form1.DataGridView1.Rows(zelleY).Cells.Item(zelleX).Image = Form1.PictureBox1.Image
             End If
             If zeigebildeintragen = "1" Then
-                Form1.DataGridView1.Rows(zelleY - 0).Cells.Item(zelleX - 0).Image = Form1.PictureBox2.Image
+                Form1.DataGridView1.Rows(zelleY).Cells.Item(zelleX).Image = Form1.PictureBox2.Image
             End If
             If zeigebildeintragen = "2" Then
-                Form1.DataGridView1.Rows(zelleY - 0).Cells.Item(zelleX - 0).Image = Form1.PictureBox3.Image
+                Form1.DataGridView1.Rows(zelleY).Cells.Item(zelleX).Image = Form1.PictureBox3.Image
             End If
             If zeigebildeintragen = "3" Then
-                Form1.DataGridView1.Rows(zelleY - 0).Cells.Item(zelleX - 0).Image = Form1.PictureBox4.Image
+                Form1.DataGridView1.Rows(zelleY).Cells.Item(zelleX).Image = Form1.PictureBox4.Image
             End If
             If zeigebildeintragen = "4" Then
-                Form1.DataGridView1.Rows(zelleY - 0).Cells.Item(zelleX - 0).Image = Form1.PictureBox5.Image
+                Form1.DataGridView1.Rows(zelleY).Cells.Item(zelleX).Image = Form1.PictureBox5.Image
             End If
             If zeigebildeintragen = "5" Then
-                Form1.DataGridView1.Rows(zelleY - 0).Cells.Item(zelleX - 0).Image = Form1.PictureBox6.Image
+                Form1.DataGridView1.Rows(zelleY).Cells.Item(zelleX).Image = Form1.PictureBox6.Image
             End If
             If zeigebildeintragen = "6" Then
-                Form1.DataGridView1.Rows(zelleY - 0).Cells.Item(zelleX - 0).Image = Form1.PictureBox7.Image
+                Form1.DataGridView1.Rows(zelleY).Cells.Item(zelleX).Image = Form1.PictureBox7.Image
             End If
             If zeigebildeintragen = "7" Then
-                Form1.DataGridView1.Rows(zelleY - 0).Cells.Item(zelleX - 0).Image = Form1.PictureBox8.Image
+                Form1.DataGridView1.Rows(zelleY).Cells.Item(zelleX).Image = Form1.PictureBox8.Image
             End If
             If zeigebildeintragen = "8" Then
-                Form1.DataGridView1.Rows(zelleY - 0).Cells.Item(zelleX - 0).Image = Form1.PictureBox9.Image
+                Form1.DataGridView1.Rows(zelleY).Cells.Item(zelleX).Image = Form1.PictureBox9.Image
             End If
             If zeigebildeintragen = "9" Then
-                Form1.DataGridView1.Rows(zelleY - 0).Cells.Item(zelleX - 0).Image = Form1.PictureBox10.Image
+                Form1.DataGridView1.Rows(zelleY).Cells.Item(zelleX).Image = Form1.PictureBox10.Image
             End If
             If zeigebildeintragen = "A" Then
-                Form1.DataGridView1.Rows(zelleY - 0).Cells.Item(zelleX - 0).Image = Form1.PictureBox11.Image
+                Form1.DataGridView1.Rows(zelleY).Cells.Item(zelleX).Image = Form1.PictureBox11.Image
             End If
             If zeigebildeintragen = "B" Then
-                Form1.DataGridView1.Rows(zelleY - 0).Cells.Item(zelleX - 0).Image = Form1.PictureBox12.Image
+                Form1.DataGridView1.Rows(zelleY).Cells.Item(zelleX).Image = Form1.PictureBox12.Image
             End If
             If zeigebildeintragen = "C" Then
-                Form1.DataGridView1.Rows(zelleY - 0).Cells.Item(zelleX - 0).Image = Form1.PictureBox37.Image
+                Form1.DataGridView1.Rows(zelleY).Cells.Item(zelleX).Image = Form1.PictureBox37.Image
             End If
             If zeigebildeintragen = "D" Then
-                Form1.DataGridView1.Rows(zelleY - 0).Cells.Item(zelleX - 0).Image = Form1.PictureBox42.Image
+                Form1.DataGridView1.Rows(zelleY).Cells.Item(zelleX).Image = Form1.PictureBox42.Image
             End If
             If zeigebildeintragen = "E" Then
-                Form1.DataGridView1.Rows(zelleY - 0).Cells.Item(zelleX - 0).Image = Form1.PictureBox43.Image
+                Form1.DataGridView1.Rows(zelleY).Cells.Item(zelleX).Image = Form1.PictureBox43.Image
             End If
             Form1.DataGridView1.Refresh()
         End If

@@ -17,10 +17,6 @@ Imports System.Drawing.Printing
 
 Partial Module Module1
 
-    Partial Public Class SFTP
-    End Class
-
-
     ''' <summary>
     ''' Writes a two-line file: the fixed header, then the encoded current time. The same time is
     ''' kept in clouddateizeit. Any error is swallowed and only closes the file.
@@ -287,7 +283,7 @@ info:
             zielpfad = FTPdomainadresseroot & "/" & FTPwebpfad & "/caldalix-web-lc.trm"
         End If
         DownloadStringForumDateiZeit(zielpfad)
-        If CStr(servertext) <> "" Then Form4.Button25.Visible = False
+        If servertext <> "" Then Form4.Button25.Visible = False
 
     End Sub
     Public Sub ConfigSperreAnlegen()
@@ -306,8 +302,8 @@ info:
 
         ' With a transfer type other than "SFTP" or "FTP" nothing is uploaded, but the button is
         ' still hidden.
-        If CStr(transfertyp) = "SFTP" Then DateiHochladenSFTP()
-        If CStr(transfertyp) = "FTP" Then DateiHochladenFTP()
+        If transfertyp = "SFTP" Then DateiHochladenSFTP()
+        If transfertyp = "FTP" Then DateiHochladenFTP()
 
         Form1.Cursor = Cursors.Default
 

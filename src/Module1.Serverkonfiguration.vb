@@ -217,8 +217,7 @@ Partial Module Module1
             Else
                 .Credentials = New System.Net.NetworkCredential(FTPverzeichnisbenutzer, FTPverzeichnispasswort)
             End If
-            Dim str As String = .DownloadString(address)
-            servertext = str
+            servertext = .DownloadString(address)
         End With
         Return
 Form27Label:
@@ -254,8 +253,7 @@ Form27Label:
             Else
                 .Credentials = New System.Net.NetworkCredential(FTPverzeichnisbenutzer, FTPverzeichnispasswort)
             End If
-            Dim str As String = .DownloadString(address)
-            servertext = str
+            servertext = .DownloadString(address)
         End With
         Return
 Fehler:
@@ -272,8 +270,7 @@ Fehler:
             Else
                 .Credentials = New System.Net.NetworkCredential(FTPverzeichnisbenutzer, FTPverzeichnispasswort)
             End If
-            Dim str As String = .DownloadString(address)
-            servertext = str
+            servertext = .DownloadString(address)
         End With
         Return
 Fehler:
@@ -291,8 +288,7 @@ Fehler:
             Else
                 .Credentials = New System.Net.NetworkCredential(FTPverzeichnisbenutzer, FTPverzeichnispasswort)
             End If
-            Dim str As String = .DownloadString(address)
-            servertext = str
+            servertext = .DownloadString(address)
         End With
         Return
 Fehler:

@@ -233,8 +233,6 @@ On Error Resume Next
         servertext = Form1.RichTextBox1.Text
         Form1.DataGridView2.Rows.Clear()
         position2 = 1
-        Dim i
-        i = 0
         While position2 <> 0
             position2 = InStr(servertext, Chr(10))
             If position2 <> 0 Then

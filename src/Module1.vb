@@ -346,9 +346,6 @@ Fehlermeldung:
 
                 ' Throw on any error
                 transferResult.Check()
-
-                For Each transfer As Object In transferResult.Transfers
-                Next
             End Using
 
         Catch ex As Exception
@@ -395,9 +392,6 @@ Fehlermeldung:
 
                 ' Throw on any error
                 transferResult.Check()
-
-                For Each transfer As Object In transferResult.Transfers
-                Next
             End Using
         Catch ex As Exception
             ' Callers learn about a failed PDF upload only through this flag.

@@ -55,7 +55,6 @@ Public Class Session
             Using stream As FileStream = File.OpenRead(localPath)
                 Connected().UploadFile(stream, remotePath, True)
             End Using
-            result.AddTransfer(localPath)
             If remove Then File.Delete(localPath)
         Catch ex As Exception
             result.AddFailure(ex)
