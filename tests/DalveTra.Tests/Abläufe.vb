@@ -13,14 +13,10 @@ Public Module Abläufe
     End Function
 
     Public Sub Vorbereiten()
-        Abläufe.Clear()
+        Programmlauf.Abläufe.Clear()
         Programmlauf.Abläufe("Erststart") = AddressOf Erststart
         Programmlauf.Abläufe("StartUndEnde") = AddressOf StartUndEnde
         Programmlauf.Abläufe("StartUndSchließen") = AddressOf StartUndSchließen
-    End Sub
-
-    Private Sub Clear()
-        Programmlauf.Abläufe.Clear()
     End Sub
 
     ''' <summary>Füllt die lokale Serverkonfiguration (Form27) für die Server dieses Rechners.</summary>

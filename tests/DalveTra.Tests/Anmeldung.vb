@@ -67,9 +67,8 @@ Public Module Anmeldung
 
     ''' <summary>Der entschlüsselte Inhalt einer Zelle der Forumsdatei auf dem Server.</summary>
     Public Function ServerZelle(ByVal n As Integer, ByVal x As Integer, ByVal y As Integer) As String
-        Dim zeilen = File.ReadAllLines(Serverdatei("caldalix-web-" & n.ToString("00") & ".trm"))
         ' Kopf: Kennung, Zeit, Name, online, Layout, drei Passwörter, Hinweistext, -link, -pflicht.
-        akodiert = zeilen(11 + x * zeilenmax + y)
+        akodiert = File.ReadAllLines(Serverdatei("caldalix-web-" & n.ToString("00") & ".trm"))(11 + x * zeilenmax + y)
         EintragDekodieren()
         Return aunkodiert
     End Function

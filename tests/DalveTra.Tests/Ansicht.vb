@@ -1,5 +1,5 @@
 ''' <summary>
-''' Nachschlagen und Ansicht (JOBS.md 12-16, 28-31, Issue 5): Suche, Historie, letzter
+''' Nachschlagen und Ansicht: Suche, Historie, letzter
 ''' Schreibzugriff, Infotext, Über das Programm, Schriftformat, Zellgröße, Sprache und neue
 ''' Anmeldung, von Form1 aus nach der Anmeldung, gegen die Server dieses Rechners.
 ''' </summary>

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Der Dokumente-Server (Forum -4, JOBS.md 27, Issue 8): Anmeldung über Form4.Button24 und Form25,
+''' Der Dokumente-Server (Forum -4): Anmeldung über Form4.Button24 und Form25,
 ''' dann in Form24 Liste, Öffnen, Speichern, Umbenennen, Löschen, Einstellungen, lokale Kopien
 ''' löschen, Aktualisierung und Offline, über SFTP und über FTP gegen die Server dieses Rechners.
 ''' </summary>

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Drucken und Hilfe (JOBS.md 32-35, Issue 9) aus Form1 nach der Anmeldung: Druckeinstellung
+''' Drucken und Hilfe aus Form1 nach der Anmeldung: Druckeinstellung
 ''' (Label31), Druckvorschau (Label30), PDF (Label90) und Kontaktseite (Label71).
 ''' </summary>
 Public Module Druck

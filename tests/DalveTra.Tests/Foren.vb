@@ -1,5 +1,5 @@
 ''' <summary>
-''' Ein Forum öffnen und darin arbeiten (JOBS.md 6-11 und 17, Issue 4): Forumauswahl Form4,
+''' Ein Forum öffnen und darin arbeiten: Forumauswahl Form4,
 ''' Anmeldung Form5, Eintragen, Markierungen, Rückgängig, Zwischenablage und die
 ''' Live-Aktualisierung von Form1, gegen die Server dieses Rechners.
 ''' </summary>

@@ -51,8 +51,7 @@ Public Module Forumdatei
 
         Gleich("Probeforum", forumname, "Forumname")
         Gleich("s1", passwortschreiben, "Schreibpasswort")
-        Dim gitter = Hauptfenster().DataGridView1
-        Gleich("Hallo Welt", gitter.Item(3, 4).Value, "Text der Zelle")
+        Gleich("Hallo Welt", Hauptfenster().DataGridView1.Item(3, 4).Value, "Text der Zelle")
         Prüfen(Bild(3, 4) Is Hauptfenster().PictureBox4.Image, "Bild für Code 3")
         Prüfen(Bild(5, 6) Is Hauptfenster().PictureBox43.Image, "Bild für Code E")
         Prüfen(Bild(0, 0) Is Hauptfenster().PictureBox1.Image, "Bild einer leeren Zelle")

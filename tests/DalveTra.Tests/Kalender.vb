@@ -1,5 +1,5 @@
 ''' <summary>
-''' Die Kalenderforen (JOBS.md 18-23, Issue 6) durch Form1 als Admin: Blättern, Kalender
+''' Die Kalenderforen durch Form1 als Admin: Blättern, Kalender
 ''' formatieren, fehlende Tage, Feiertage und Wochenenden (Form13), Ferien, Tagesansicht und
 ''' Stempel. Die Tage sind am Kalender geprüft: Ostern 2026 am 5. April, 2027 am 28. März, Erster
 ''' Advent 2026 am 29. und 2027 am 28. November, Buß- und Bettag 2026 am 18. November.

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Start, Ende und Serverkonfiguration (JOBS.md 1-6) gegen die Server dieses Rechners.
+''' Start, Ende und Serverkonfiguration gegen die Server dieses Rechners.
 ''' </summary>
 Public Module Server
 

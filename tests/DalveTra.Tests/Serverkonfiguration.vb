@@ -4,10 +4,6 @@
 ''' </summary>
 Public Module Serverkonfiguration
 
-    Private Function F4() As DalveTra.Form4
-        Return DalveTra.My.MyProject.Forms.Form4
-    End Function
-
     ''' <summary>Zeigt Form15 modal und drückt dort den Knopf, dann die Antworten.</summary>
     Public Sub Form15Knopf(ByVal knopf As String, ParamArray antworten As String())
         Dialoge.Bedienen("Form15", Sub(f) KnopfDrücken(f, knopf))

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Verwaltung eines Forums (JOBS.md 24-26, Issue 7): Einstellungen (Label80, Form26), Forum
+''' Verwaltung eines Forums: Einstellungen (Label80, Form26), Forum
 ''' kopieren, einfügen, ausschneiden, löschen und wiederherstellen (Label76, 77, 75, 85, 81) und die
 ''' Benutzerlisten (Form4.Button23, Form22), gegen die Server dieses Rechners.
 ''' </summary>
