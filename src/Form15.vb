@@ -1,5 +1,4 @@
 Imports WinSCP
-Imports System.IO
 
 ''' <summary>
 ''' Configuration window for one transfer type. Only the group box matching transfertyp is enabled,

@@ -1,10 +1,3 @@
-Imports System.Management 'Diese Zeile bitte immer oberhalb von "Namespace" einfügen!
-Imports WinSCP
-Imports System.Net.Mail
-Imports PdfSharp
-Imports PdfSharp.Drawing
-Imports PdfSharp.Pdf
-
 Partial Module Module1
 
     Public anzahlabgemeldeterbenutzer As Object 'in denm feld tmp(0) steht bei bentutzexit die anzahl der abgemeldeten benutzer

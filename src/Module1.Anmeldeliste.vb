@@ -1,13 +1,3 @@
-Imports PdfSharp.Pdf
-Imports PdfSharp.Drawing
-Imports PdfSharp
-
-
-Imports System.Net.Mail
-
-Imports Microsoft.Win32
-
-
 Partial Module Module1
 
 	Public Sub BenutzerAnmelden()

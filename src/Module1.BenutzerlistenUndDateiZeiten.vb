@@ -1,9 +1,3 @@
-Imports System.Text.Encoding
-Imports System.Net.Mail
-Imports System.Security.Cryptography
-Imports WinSCP
-Imports System.Math
-Imports Microsoft.VisualBasic
 Partial Module Module1
 
 

@@ -1,7 +1,3 @@
-Imports System.Drawing.Imaging
-Imports System.Drawing.Drawing2D
-Imports System.Security.Cryptography
-
 Partial Module Module1
 
 

@@ -1,5 +1,3 @@
-Imports Microsoft.Win32
-Imports WinSCP
 Partial Module Module1
 
 

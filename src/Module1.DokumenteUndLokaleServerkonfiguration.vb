@@ -1,8 +1,3 @@
-Imports System.IO
-Imports System.Net
-Imports WinSCP
-
-
 Partial Module Module1
 
 

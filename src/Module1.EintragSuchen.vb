@@ -1,12 +1,3 @@
-Imports WinSCP
-Imports System.Net.Mail
-Imports System.Net.Mime
-Imports System.IO
-Imports PdfSharp
-Imports PdfSharp.Drawing
-Imports PdfSharp.Pdf
-Imports Microsoft.VisualBasic.FileIO.FileSystem
-Imports System.Security.Cryptography
 Partial Module Module1
 
 

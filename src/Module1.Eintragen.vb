@@ -1,14 +1,3 @@
-Imports System.Net.Sockets
-Imports System
-Imports System.Drawing.Drawing2D
-Imports System.Windows.Forms
-Imports System.Resources
-Imports System.Drawing
-Imports System.IO.Compression
-Imports System.Security.Cryptography
-Imports PdfSharp
-Imports WinSCP
-
 Partial Module Module1
 
 #Region "Global Variables"

@@ -1,10 +1,3 @@
-Imports System.Management
-Imports WinSCP
-Imports System.Security.Cryptography
-Imports PdfSharp
-Imports PdfSharp.Drawing
-Imports PdfSharp.Pdf
-
 Partial Module Module1
 
     ''' <summary>

@@ -1,11 +1,5 @@
 Option Strict Off
 Option Explicit On
-Imports System.Linq
-Imports System.IO.Compression
-Imports System.Timers
-Imports WinSCP
-Imports System.Management
-Imports System.Collections.Generic
 
 Partial Module Module1
 

@@ -1,20 +1,3 @@
-Imports Microsoft.VisualBasic
-Imports System
-Imports System.IO
-Imports System.Math
-Imports System.Drawing.Imaging
-
-
-Imports Microsoft.VisualBasic.ApplicationServices
-
-
-Imports WinSCP
-Imports Microsoft.Win32
-
-Imports PdfSharp.Pdf
-Imports PdfSharp.Drawing
-Imports System.Drawing.Printing
-
 Partial Module Module1
 
     ''' <summary>

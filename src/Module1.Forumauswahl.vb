@@ -1,5 +1,3 @@
-Imports WinSCP
-
 Partial Module Module1
 
 

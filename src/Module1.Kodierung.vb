@@ -1,14 +1,3 @@
-Imports System
-Imports WinSCP
-Imports System.Runtime.InteropServices
-Imports System.Security
-Imports System.Management
-Imports Microsoft.win32
-
-Imports PdfSharp
-Imports PdfSharp.Pdf
-Imports PdfSharp.Drawing
-
 Partial Module Module1
 
     Sub MailFelderKodieren()

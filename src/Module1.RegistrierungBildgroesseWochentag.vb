@@ -1,21 +1,4 @@
-Imports System.TimeZoneInfo
-Imports Microsoft
-Imports System.Security.Permissions
-Imports Microsoft.Win32
-Imports Microsoft.VisualBasic.Devices
-Imports Microsoft.VisualBasic.FileIO
 Imports System.Security.Principal
-Imports System.Net
-Imports System.Management
-Imports System.Runtime.InteropServices
-Imports System.Reflection
-Imports System.Resources
-Imports PdfSharp.Drawing
-Imports PdfSharp.Fonts
-Imports PdfSharp.Pdf
-Imports PdfSharp
-Imports System.Net.Mail
-
 
 Partial Module Module1
     '#####################################################################################################

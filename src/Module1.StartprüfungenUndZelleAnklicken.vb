@@ -1,10 +1,4 @@
-Imports System
 Imports System.Management
-Imports System.Security.Principal
-Imports WinSCP
-Imports System.Media
-Imports System.Runtime.InteropServices
-
 
 Partial Module Module1
 

@@ -1,5 +1,4 @@
 Imports WinSCP
-Imports System.IO
 
 Partial Module Module1
 

@@ -1,13 +1,3 @@
-Imports WinSCP
-Imports System.Xml.XPath
-Imports System.Security.Cryptography
-Imports System.IO
-Imports Microsoft.Win32
-Imports System.Math
-Imports System.Drawing.Drawing2D
-Imports PdfSharp.Drawing
-Imports PdfSharp.Pdf
-
 Partial Module Module1
 
     Public Sub VersionBestimmen()

@@ -1,8 +1,3 @@
-Imports Microsoft.Win32
-Imports System.Resources
-Imports WINSCP
-Imports System.Management
-Imports System.Net.Mail
 Partial Module Module1
 
     Sub ZeigeInfo()
