@@ -1,6 +1,6 @@
 Partial Module Module1
 
-    Public anzahlabgemeldeterbenutzer As Object 'in denm feld tmp(0) steht bei bentutzexit die anzahl der abgemeldeten benutzer
+    Public anzahlabgemeldeterbenutzer As Object 'in denm feld benutzerzeit(0) steht bei bentutzexit die anzahl der abgemeldeten benutzer
 
     Public Sub LöscheBenutzerAusAbmeldeliste() 'löscht einen als arbeitsangemeldeter in der abmedllistenverwaltung sichtbaren benutzer
         'deklarationen
@@ -26,7 +26,7 @@ Partial Module Module1
             If UCase(benutzerloeschen) = UCase(benutzername(i)) Then 'ist der zu löschende benutzer in der liste 
                 For j = i To anzahl - 1
                     benutzername(j) = benutzername(j + 1) 'dann alle übrigen eins "runterschieben"
-                    tmp(j) = tmp(j + 1)
+                    benutzerzeit(j) = benutzerzeit(j + 1)
                 Next j
                 ' After the inner loop, j equals anzahl, so the last occupied slot is cleared. For
                 ' example, with anzahl = 3 and a match at 1, slots 1 and 2 take 2 and 3, and slot 3
@@ -59,7 +59,7 @@ Partial Module Module1
             aunkodiert = benutzername(i)
             MailFelderKodieren()
             Print(1, akodiert) : Print(1, vbCrLf)
-            aunkodiert = tmp(i)
+            aunkodiert = benutzerzeit(i)
             MailFelderKodieren()
             Print(1, akodiert) : Print(1, vbCrLf)
         Next
@@ -130,7 +130,7 @@ fehler:
 
         For k = 1 To 1000 'die liste GENERELL löschen
             benutzername(k) = ""
-            tmp(k) = ""
+            benutzerzeit(k) = ""
         Next k
 
         'die liste laden
@@ -152,7 +152,7 @@ fehler:
             ' Empty names are skipped, so ak counts only filled entries.
             If hilfbenutzername <> "" Then
                 ak = ak + 1
-                benutzername(ak) = hilfbenutzername : tmp(ak) = hiltmp
+                benutzername(ak) = hilfbenutzername : benutzerzeit(ak) = hiltmp
             End If
             ' Stops at 1000, the range the clearing loops use.
             If ak >= 1000 Then Exit Do
@@ -164,13 +164,13 @@ fehler:
         ' Slot ak+1 is emptied because the duplicate passes compare entry i with i+1 and shift j+1
         ' down, up to i = ak.
         benutzername(ak + 1) = "" 'letztes feld dem benutzer leeren
-        tmp(ak + 1) = ""
+        benutzerzeit(ak + 1) = ""
         For i = 1 To ak - 1 'liste sortieren
             For j = i + 1 To ak
                 If UCase(benutzername(i)) > UCase(benutzername(j)) Then
-                    hilfbenutzername = benutzername(i) : hiltmp = tmp(i)
-                    benutzername(i) = benutzername(j) : tmp(i) = tmp(j)
-                    benutzername(j) = hilfbenutzername : tmp(j) = hiltmp
+                    hilfbenutzername = benutzername(i) : hiltmp = benutzerzeit(i)
+                    benutzername(i) = benutzername(j) : benutzerzeit(i) = benutzerzeit(j)
+                    benutzername(j) = hilfbenutzername : benutzerzeit(j) = hiltmp
                 End If
             Next j
         Next i
@@ -182,7 +182,7 @@ fehler:
             If UCase(benutzername(i)) = UCase(benutzername(i + 1)) Then
                 For j = i To ak
                     benutzername(j) = benutzername(j + 1)
-                    tmp(j) = tmp(j + 1)
+                    benutzerzeit(j) = benutzerzeit(j + 1)
                 Next j
             End If
         Next i
@@ -191,7 +191,7 @@ fehler:
             If UCase(benutzername(i)) = UCase(benutzername(i + 1)) Then
                 For j = i To ak
                     benutzername(j) = benutzername(j + 1)
-                    tmp(j) = tmp(j + 1)
+                    benutzerzeit(j) = benutzerzeit(j + 1)
                 Next j
             End If
         Next i
@@ -207,7 +207,7 @@ fehler:
 weiter:
 
         ' Str adds a leading space for non-negative values, so 3 is stored as " 3".
-        tmp(0) = Str(ak) 'die anzahl der abgemeldeten mitarbeiter im feld 0 übertragen 
+        benutzerzeit(0) = Str(ak) 'die anzahl der abgemeldeten mitarbeiter im feld 0 übertragen 
         anzahlabgemeldeterbenutzer = ak
 
         logoutwebdateizeitalt = logoutwebdateizeit 'wird später für die benutzer uhr auf map VorneUhrcomand.vb gebraucht
@@ -242,7 +242,7 @@ fehler:
         ' separate entry.
         benutzername(anzahl) = Environment.UserName & " (" & benutzeripadresse & ")"
         ' The time is stored as text in the current culture format.
-        tmp(anzahl) = Date.Now
+        benutzerzeit(anzahl) = Date.Now
 
         'die abmeldeliste sortieren
         'finde den letzten exiting benutzer und implementiere ihn sortiert
@@ -250,9 +250,9 @@ fehler:
         For i = 1 To anzahl - 1 'liste sortieren
             For j = i To anzahl
                 If UCase(benutzername(i)) > UCase(benutzername(j)) Then
-                    hilfbenutzername = benutzername(i) : hiltmp = tmp(i)
-                    benutzername(i) = benutzername(j) : tmp(i) = tmp(j)
-                    benutzername(j) = hilfbenutzername : tmp(j) = hiltmp
+                    hilfbenutzername = benutzername(i) : hiltmp = benutzerzeit(i)
+                    benutzername(i) = benutzername(j) : benutzerzeit(i) = benutzerzeit(j)
+                    benutzername(j) = hilfbenutzername : benutzerzeit(j) = hiltmp
                 End If
             Next j
         Next i
@@ -261,7 +261,7 @@ fehler:
             If UCase(benutzername(i)) = UCase(benutzername(i + 1)) Then
                 For j = i To anzahl
                     benutzername(j) = benutzername(j + 1)
-                    tmp(j) = tmp(j + 1)
+                    benutzerzeit(j) = benutzerzeit(j + 1)
                 Next j
             End If
         Next i
@@ -270,7 +270,7 @@ fehler:
             If UCase(benutzername(i)) = UCase(benutzername(i + 1)) Then
                 For j = i To anzahl
                     benutzername(j) = benutzername(j + 1)
-                    tmp(j) = tmp(j + 1)
+                    benutzerzeit(j) = benutzerzeit(j + 1)
                 Next j
             End If
         Next i
@@ -299,7 +299,7 @@ fehler:
             aunkodiert = benutzername(i)
             MailFelderKodieren()
             Print(1, akodiert) : Print(1, vbCrLf)
-            aunkodiert = tmp(i)
+            aunkodiert = benutzerzeit(i)
             MailFelderKodieren()
             Print(1, akodiert) : Print(1, vbCrLf)
         Next

@@ -257,7 +257,7 @@ Partial Module Module1
             ' Clearing keeps old names from surviving a shorter list. Both arrays need an upper
             ' bound of at least 1000.
             benutzername(zaehler1) = ""
-            tmp(zaehler1) = ""
+            benutzerzeit(zaehler1) = ""
         Next
         On Error GoTo fehlerbehandlung1
         ' File number 1 is fixed. FileClose() without arguments closes every file opened with
@@ -271,7 +271,7 @@ Partial Module Module1
         akodiert = LineInput(1)
         MailFelderDekodieren()
         loginwebdateizeit = aunkodiert
-        ' Records are pairs of lines: the name, then its tmp value. An odd number of lines after
+        ' Records are pairs of lines: the name, then its benutzerzeit value. An odd number of lines after
         ' the header makes the second LineInput read past the end, which jumps to
         ' fehlerbehandlung1 and reports zero users.
         Do Until EOF(1)
@@ -285,7 +285,7 @@ Partial Module Module1
             If tmpa <> "" Then
                 zaehler = zaehler + 1
                 benutzername(zaehler) = tmpa
-                tmp(zaehler) = tmpb
+                benutzerzeit(zaehler) = tmpb
             End If
             If zaehler >= 1000 Then Exit Do
         Loop
@@ -295,17 +295,17 @@ Partial Module Module1
         ' This empty entry after the last name is what the duplicate passes compare against and
         ' shift into freed slots.
         benutzername(zaehler + 1) = ""
-        tmp(zaehler + 1) = ""
+        benutzerzeit(zaehler + 1) = ""
         'bouble sort nicht optimal
         For zaehler1 = 1 To zaehler - 1
             For zaehler2 = zaehler1 + 1 To zaehler
                 If UCase(benutzername(zaehler1)) > UCase(benutzername(zaehler2)) Then
                     tmpa = benutzername(zaehler1)
-                    tmpb = tmp(zaehler1)
+                    tmpb = benutzerzeit(zaehler1)
                     benutzername(zaehler1) = benutzername(zaehler2)
-                    tmp(zaehler1) = tmp(zaehler2)
+                    benutzerzeit(zaehler1) = benutzerzeit(zaehler2)
                     benutzername(zaehler2) = tmpa
-                    tmp(zaehler2) = tmpb
+                    benutzerzeit(zaehler2) = tmpb
                 End If
             Next
         Next
@@ -315,7 +315,7 @@ Partial Module Module1
             If UCase(benutzername(zaehler1)) = UCase(benutzername(zaehler1 + 1)) Then
                 For zaehler2 = zaehler1 To zaehler
                     benutzername(zaehler2) = benutzername(zaehler2 + 1)
-                    tmp(zaehler2) = tmp(zaehler2 + 1)
+                    benutzerzeit(zaehler2) = benutzerzeit(zaehler2 + 1)
                 Next
             End If
         Next
@@ -324,7 +324,7 @@ Partial Module Module1
             If UCase(benutzername(zaehler1)) = UCase(benutzername(zaehler1 + 1)) Then
                 For zaehler2 = zaehler1 To zaehler
                     benutzername(zaehler2) = benutzername(zaehler2 + 1)
-                    tmp(zaehler2) = tmp(zaehler2 + 1)
+                    benutzerzeit(zaehler2) = benutzerzeit(zaehler2 + 1)
                 Next
             End If
         Next
@@ -339,7 +339,7 @@ Partial Module Module1
 Beenden:
         ' Index 0 holds the count as text with Str's leading space, so " 42", or " 0" after an
         ' error.
-        tmp(0) = Str(zaehler)
+        benutzerzeit(0) = Str(zaehler)
         anzahlangemeldeterbenutzer = zaehler
         loginwebdateizeitalt = loginwebdateizeit 'damit kann festgesellt werden ob es sich um neue origionale anmeldungszeitaktualisierung handelt oder die datei schon geservert wurde und nicht aktualir ist.
         DateiSofortLöschen()

@@ -12,18 +12,18 @@ Partial Module Module1
 		BenutzerListeDownloaden()
 		lnummer = anzahlangemeldeterbenutzer + 1
 		benutzername(lnummer) = Environment.UserName & " (" & benutzeripadresse & ")"
-		tmp(lnummer) = System.DateTime.Now
-		' Exchange sort by name, ignoring case; the timestamp in tmp is swapped along so each name
+		benutzerzeit(lnummer) = System.DateTime.Now
+		' Exchange sort by name, ignoring case; the timestamp in benutzerzeit is swapped along so each name
 		' keeps its own time.
 		For i = 1 To lnummer - 1
 			For j = i To lnummer
 				If UCase(benutzername(i)) > UCase(benutzername(j)) Then
 					k = benutzername(i)
-					tmp2 = tmp(i)
+					tmp2 = benutzerzeit(i)
 					benutzername(i) = benutzername(j)
-					tmp(i) = tmp(j)
+					benutzerzeit(i) = benutzerzeit(j)
 					benutzername(j) = k
-					tmp(j) = tmp2
+					benutzerzeit(j) = tmp2
 				End If
 			Next j
 		Next i
@@ -34,7 +34,7 @@ Partial Module Module1
 			If UCase(benutzername(i)) = UCase(benutzername(i + 1)) Then
 				For j = i To lnummer
 					benutzername(j) = benutzername(j + 1)
-					tmp(j) = tmp(j + 1)
+					benutzerzeit(j) = benutzerzeit(j + 1)
 				Next j
 			End If
 		Next i
@@ -44,7 +44,7 @@ Partial Module Module1
 			If UCase(benutzername(i)) = UCase(benutzername(i + 1)) Then
 				For j = i To lnummer
 					benutzername(j) = benutzername(j + 1)
-					tmp(j) = tmp(j + 1)
+					benutzerzeit(j) = benutzerzeit(j + 1)
 				Next j
 			End If
 		Next i
@@ -78,7 +78,7 @@ Partial Module Module1
 			MailFelderKodieren()
 			Print(1, akodiert)
 			Print(1, vbCrLf)
-			aunkodiert = tmp(i)
+			aunkodiert = benutzerzeit(i)
 			MailFelderKodieren()
 			Print(1, akodiert)
 			Print(1, vbCrLf)
@@ -129,7 +129,7 @@ Fehler:
 			If UCase(aname) = UCase(benutzername(i)) Then
 				For j = i To anzahl - 1
 					benutzername(j) = benutzername(j + 1)
-					tmp(j) = tmp(j + 1)
+					benutzerzeit(j) = benutzerzeit(j + 1)
 				Next j
 				' After the shift loop, j equals anzahl, so this empties the last slot.
 				benutzername(j) = ""
@@ -162,7 +162,7 @@ Fehler:
 			MailFelderKodieren()
 			Print(1, akodiert)
 			Print(1, vbCrLf)
-			aunkodiert = tmp(i)
+			aunkodiert = benutzerzeit(i)
 			MailFelderKodieren()
 			Print(1, akodiert)
 			Print(1, vbCrLf)
@@ -211,7 +211,7 @@ Fehler:
 			If UCase(aname) = UCase(benutzername(i)) Then
 				For j = i To anzahl - 1
 					benutzername(j) = benutzername(j + 1)
-					tmp(j) = tmp(j + 1)
+					benutzerzeit(j) = benutzerzeit(j + 1)
 				Next j
 				benutzername(j) = ""
 			End If
@@ -242,7 +242,7 @@ Fehler:
 			MailFelderKodieren()
 			Print(1, akodiert)
 			Print(1, vbCrLf)
-			aunkodiert = tmp(i)
+			aunkodiert = benutzerzeit(i)
 			MailFelderKodieren()
 			Print(1, akodiert)
 			Print(1, vbCrLf)

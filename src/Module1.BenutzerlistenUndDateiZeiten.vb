@@ -14,7 +14,7 @@ Partial Module Module1
         Dim bNr As Integer = 0
         buser = anzahlangemeldeterbenutzer
         If buser <> 0 Then
-            ' optionenglisch = 0 selects German and shows tmp unchanged. Any other value selects
+            ' optionenglisch = 0 selects German and shows benutzerzeit unchanged. Any other value selects
             ' the US format.
             If optionenglisch = 0 Then
                 ' The heading is added as an ordinary first data row, and only when at least one
@@ -27,13 +27,13 @@ Partial Module Module1
             ' elements, and index 0 is never shown.
             For bNr = 1 To buser
                 If optionenglisch = 0 Then
-                    Form22.DataGridView1.Rows.Add(benutzername(bNr), tmp(bNr))
+                    Form22.DataGridView1.Rows.Add(benutzername(bNr), benutzerzeit(bNr))
                 Else
-                    ' tmp(bNr) is read as "dd.mm.yyyy hh:mm:ss". Characters 12 to 19 hold the
+                    ' benutzerzeit(bNr) is read as "dd.mm.yyyy hh:mm:ss". Characters 12 to 19 hold the
                     ' time. On a shorter string Mid returns less or "", and the row shows partial
                     ' text.
-                    txt = Mid(tmp(bNr), 12, 8)
-                    txt1 = tmp(bNr)
+                    txt = Mid(benutzerzeit(bNr), 12, 8)
+                    txt1 = benutzerzeit(bNr)
                     ' Swaps day and month into US order: "dd.mm.yyyy" becomes "mm/dd/yyyy".
                     txt1 = Mid(txt1, 4, 2) & "/" & Mid(txt1, 1, 2) & "/" & Mid(txt1, 7, 4)
                     ' An hour text matching none of the branches below is shown without an am/pm
@@ -98,7 +98,7 @@ Partial Module Module1
         End If
         BenutzerExitListeDownloaden()
         Form22.DataGridView2.Rows.Clear()
-        ' The second list reads benutzername and tmp again, counted by anzahlabgemeldeterbenutzer,
+        ' The second list reads benutzername and benutzerzeit again, counted by anzahlabgemeldeterbenutzer,
         ' so the first grid must be filled before BenutzerExitListeDownloaden runs.
         buser = anzahlabgemeldeterbenutzer
         If buser <> 0 Then
@@ -109,10 +109,10 @@ Partial Module Module1
             End If
             For bNr = 1 To buser
                 If optionenglisch = 0 Then
-                    Form22.DataGridView2.Rows.Add(benutzername(bNr), tmp(bNr))
+                    Form22.DataGridView2.Rows.Add(benutzername(bNr), benutzerzeit(bNr))
                 Else
-                    txt = Mid(tmp(bNr), 12, 8)
-                    txt1 = tmp(bNr)
+                    txt = Mid(benutzerzeit(bNr), 12, 8)
+                    txt1 = benutzerzeit(bNr)
                     txt1 = Mid(txt1, 4, 2) & "/" & Mid(txt1, 1, 2) & "/" & Mid(txt1, 7, 4)
                     If Mid(txt, 1, 2) = "00" Then
                         txt = "12" + Mid(txt, 3, 6) + " am"

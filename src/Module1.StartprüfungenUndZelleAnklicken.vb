@@ -13,13 +13,13 @@ Partial Module Module1
         vn = System.Environment.UserName & " (" & benutzeripadresse & ")"
         y = anzahlabgemeldeterbenutzer
         If y = Nothing Then y = 0
-        ' A matching "user (ip)" entry is removed by shifting later names and their tmp values
+        ' A matching "user (ip)" entry is removed by shifting later names and their benutzerzeit values
         ' down one slot.
         For u = 1 To y
             If UCase(vn) = UCase(benutzername(u)) Then
                 For v = u To y - 1
                     benutzername(v) = benutzername(v + 1)
-                    tmp(v) = tmp(v + 1)
+                    benutzerzeit(v) = benutzerzeit(v + 1)
                 Next
                 ' After the inner loop v equals y, so this clears the slot freed at the end of the
                 ' list.
@@ -51,7 +51,7 @@ On Error GoTo Fehler
             Call MailFelderKodieren()
             Print(1, akodiert)
             Print(1, Chr(13) & Chr(10))
-            aunkodiert = tmp(k)
+            aunkodiert = benutzerzeit(k)
             Call MailFelderKodieren()
             Print(1, akodiert)
             Print(1, Chr(13) & Chr(10))

@@ -15,7 +15,7 @@ Partial Module Module1
     Public passwortspeicher(21, 3) As String
 
     Public benutzername(1000) As String 'für Eintragungen in Benutzer-Matrix
-    Public tmp(1000) As String 'für Zwischenspeicherung
+    Public benutzerzeit(1000) As String 'An- oder Abmeldezeit zu benutzername, in Feld 0 die Anzahl
     Public AppSettings
 
     Public webdatei As String
