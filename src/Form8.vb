@@ -16,13 +16,13 @@ Public Class Form8
         ' The form size below is taken from this borrowed image, so it must be assigned first.
         Me.BackgroundImage = Form10.BackgroundImage
         ' The version line gets the " EC" suffix only when the express-config flag is 1.
-        Dim expr As String = ""
+        Dim versionzusatz As String = ""
         If versionexpressconfig = 1 Then
-            expr = " EC"
+            versionzusatz = " EC"
         End If
         If optionenglisch = 0 Then
             Label1.Text = "CALDALIX-Web-Client" & ControlChars.CrLf _
-                        & "Version: " & versionnummer & expr & ControlChars.CrLf & ControlChars.CrLf _
+                        & "Version: " & versionnummer & versionzusatz & ControlChars.CrLf & ControlChars.CrLf _
                         & "© 1994 - 2017 Jan Beispiel" & ControlChars.CrLf _
                         & "Englische Texte: Eva Muster" & ControlChars.CrLf & ControlChars.CrLf _
                         & "Lizenznehmer:" & ControlChars.CrLf _
@@ -30,7 +30,7 @@ Public Class Form8
                         & lizenznehmer
         Else
             Label1.Text = "CALDALIX-Web-Client" & ControlChars.CrLf _
-                        & "Release: " & versionnummer & expr & ControlChars.CrLf & ControlChars.CrLf _
+                        & "Release: " & versionnummer & versionzusatz & ControlChars.CrLf & ControlChars.CrLf _
                         & "© 1994 - 2017 Jan Beispiel" & ControlChars.CrLf _
                         & "English translation: Eva Muster" & ControlChars.CrLf & ControlChars.CrLf _
                         & "Licensee:" & ControlChars.CrLf _

@@ -68,7 +68,7 @@ Partial Module Module1
         If keinedateiflagge = 1 Then
             forumneuflagge = 1
         End If
-        Dim Rückgängig As String = ""
+        Dim eintragtext As String = ""
         If zeigebildeintragen = "" Then
 
             ' An empty icon code falls back to "0" so the stored entry always begins with one code
@@ -89,7 +89,7 @@ Partial Module Module1
 
         ' The typed text is kept so it can be compared with the reloaded cell to see whether the
         ' entry was accepted.
-        Rückgängig = Form1.RichTextBox1.Text
+        eintragtext = Form1.RichTextBox1.Text
         RückgängigVorbereitenEintrag()
 
         'Beim Überschreiben Kopf beibehalten
@@ -109,11 +109,11 @@ Partial Module Module1
         End If
 
 
-        textfeld(zelleX, zelleY) = zeigebildeintragen & "¤" & Environment.UserName & " (" & benutzeripadresse & ")¤" & Date.Now & "¤" & Rückgängig & vbTab & textfeld(zelleX, zelleY)
+        textfeld(zelleX, zelleY) = zeigebildeintragen & "¤" & Environment.UserName & " (" & benutzeripadresse & ")¤" & Date.Now & "¤" & eintragtext & vbTab & textfeld(zelleX, zelleY)
         ' The grid is only updated here in offline mode.
         If Not Form1.CheckBox1.Checked Then
 
-            Form1.DataGridView1.Item(zelleX, zelleY).Value = Rückgängig
+            Form1.DataGridView1.Item(zelleX, zelleY).Value = eintragtext
 
             ' An icon code not listed below leaves the cell image unchanged.
             If zeigebildeintragen = "0" Then
@@ -252,7 +252,7 @@ Partial Module Module1
 doppeltnicht:
         ' If the newest text differs from what was typed, another write replaced it or the upload
         ' did not arrive.
-        If zeigetext <> Rückgängig Then
+        If zeigetext <> eintragtext Then
 
             ' When no file existed, a failed check is reported as an initialization problem.
             If forumneuflagge = 1 Then
